@@ -1,0 +1,103 @@
+Imports System.IO
+Imports System.Reflection
+Imports Microsoft.VisualBasic.FileIO
+
+Module moduleCSV
+
+    Sub ReadCSVFileToUsersList(ByRef list As List(Of UsersModule.User), ByVal csvNameWithExt As String)
+
+        If list Is Nothing Then Exit Sub 'calling module error
+
+        ' The list is emptied first, so a missing file or any unreadable record leaves it empty,
+        ' never partly filled.
+        list.Clear()
+
+        Try
+            Using reader As TextFieldParser = New Microsoft.VisualBasic.FileIO.TextFieldParser(csvNameWithExt)
+                reader.TextFieldType = FieldType.Delimited
+                reader.SetDelimiters(",")
+                Dim currentrecord() As String
+                Dim fieldcount As Integer = 0
+                ' The first line is the header that WriteCSVFromUsersList writes.
+                If Not reader.EndOfData Then reader.ReadLine() 'skip header
+                Try
+                    While Not reader.EndOfData
+                        currentrecord = reader.ReadFields()
+                        'All the items in currentrecord() are strings.
+                        fieldcount = currentrecord.Count
+                        ' Only the first two fields are used, in User constructor order; a record
+                        ' with fewer than two fields clears the whole list.
+                        list.Add(New UsersModule.User(currentrecord(0), currentrecord(1)))
+                    End While
+                Catch
+                    list.Clear() 'cant read the file
+                End Try
+            End Using
+        Catch
+            'no file or access denied
+        End Try
+
+    End Sub
+
+    Function WriteLogToCSV(ByVal newlogentry As LogEntry, ByVal csvNameWithExt As String) As Boolean
+
+        If newlogentry Is Nothing Then Return False 'calling module error
+
+        ' The header is written only when the file does not exist yet.
+        Dim hasentries As Boolean = System.IO.File.Exists(csvNameWithExt)
+
+        Try
+            Using writer As StreamWriter = New StreamWriter(csvNameWithExt, hasentries) 'append when the file already exists
+                If Not hasentries Then
+                    writer.Write(newlogentry.FileHeader())
+                    writer.Write(vbCrLf) 'next
+                End If
+                writer.Write(newlogentry.FileEntry())
+                writer.Write(vbCrLf) 'next
+            End Using
+
+        Catch ex As Exception
+            ' Any write failure returns False and adds no entry.
+            Return False
+        End Try
+
+        Return True
+
+    End Function
+    Sub WriteCSVFromUsersList(ByVal list As List(Of UsersModule.User), ByVal csvNameWithExt As String)
+
+        Try
+            ' The file is overwritten, not appended. Any failure here is swallowed silently.
+            Using writer As StreamWriter = New StreamWriter(csvNameWithExt)
+
+                'header
+                Dim templogentry2 As New UsersModule.User
+                Dim templogproperties As PropertyInfo() = templogentry2.GetType().GetProperties()
+                Dim p As Int16
+                ' The header holds the quoted property names, for example "VerbalTag","UserName".
+                For p = 1 To templogproperties.Count
+                    writer.Write(Chr(34) & templogproperties(p - 1).Name & Chr(34))
+                    If p <> templogproperties.Count Then writer.Write(",")
+                Next
+                writer.Write(vbCrLf)
+
+                Dim f As String
+                For Each dbitem As UsersModule.User In list
+                    For p = 1 To templogproperties.Count
+                        ' Commas become spaces, so "Smith, J" is saved as "Smith  J". A value of
+                        ' Nothing is written as "".
+                        f = Convert.ToString(dbitem.GetType().GetProperty(templogproperties(p - 1).Name).GetValue(dbitem, Nothing)).Replace(",", " ")
+                        writer.Write(Chr(34) & f & Chr(34))
+                        If p <> templogproperties.Count Then writer.Write(",")
+                    Next
+                    writer.Write(vbCrLf)
+                Next
+            End Using
+
+        Catch
+
+        End Try
+
+    End Sub
+
+End Module
