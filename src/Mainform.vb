@@ -659,7 +659,7 @@ Public Class Mainform
         ' unchanged.
         If portIndex < 0 Then
             Try
-                ports = System.IO.Ports.SerialPort.GetPortNames()
+                ports = SerialPort.GetPortNames()
                 portIndex = ports.Count - 1
             Catch
                 ports = Nothing

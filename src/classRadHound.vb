@@ -13,6 +13,15 @@ Public Class classRadHound
     Private Const LEN_COMMAND As Integer = 35           'max command size
     Private Const LEN_RESPONSE As Integer = 4096        'max response size
     Public Const COM_MAXATTEMPTS As Integer = 5
+    Private Const CHARESC As Integer = 27 'ESC
+
+    ''' <summary>
+    ''' Statistics group for commandStatsReset; its number goes into the command.
+    ''' </summary>
+    Public Enum enumNEMOStatsResetGroup
+        Group1 = 1
+        Group2 = 2
+    End Enum
 
     Private state_mainptr As Mainform
 

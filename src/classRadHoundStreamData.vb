@@ -462,6 +462,9 @@ Public Class classRadHoundStreamData
     Public Const RINGBUFFER_BAT As Integer = 3
     Public Const RINGBUFFER_HVT As Integer = 4
     Public Const RINGBUFFER_COUNT As Integer = 5
+    Public Enum enumRadHoundBuffer
+        rawCounts = RINGBUFFER_GROSS
+    End Enum
 
     ''' <summary>
     ''' One averaged channel from the packet: the latest and mean readings, the ring fill and

@@ -248,3 +248,8 @@ Public Class classSerialPort
     End Sub
 
 End Class
+
+Public Structure struct_comsettings
+    Public portno As Integer
+    Public baud As Integer
+End Structure
