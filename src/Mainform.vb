@@ -158,6 +158,9 @@ Public Class Mainform
         'set the initial states
         state_isStreaming = False
 
+        'apply the saved rolling background averaging
+        Backgnd.SetBackgroundAveraging(My.Settings.RollingBackgroundDelay, My.Settings.RollingBackgroundAverageTime)
+
         'create the Radhound 
         state_radhound = New classRadHound(Me)
 

@@ -10,7 +10,7 @@ Partial Friend Class MyApplication
             'Get the correct filename of the settings file from 
             'the inner exception.
             Dim Filename As String = ex.Filename
-            If ex.InnerException IsNot Nothing Then
+            If TypeOf ex.InnerException Is Configuration.ConfigurationException Then
                 Filename = DirectCast(ex.InnerException, Configuration.ConfigurationException).Filename
             End If
             MessageBox.Show("Handhound has detected that the file which stores the settings has become corrupted." + vbCrLf + "Default values will be used, but you may wish to restore your own settings", "Handhound settings file corruption detected", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
