@@ -1,0 +1,114 @@
+Imports System.Collections.Concurrent
+Imports System.Threading
+
+''' <summary>
+''' Runs one Mainform on its own UI thread in a folder of its own, with the ratemeter's port file
+''' and Users.csv there, and standard input replaced by phrases the tests say.
+''' </summary>
+Public Class MonitorFixture
+    Implements IDisposable
+
+    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "monitor-" & Guid.NewGuid().ToString("N"))
+    Public Form As Mainform
+    Private ReadOnly phrases As New BlockingCollection(Of String)
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+        Environment.CurrentDirectory = Folder
+        WindowsApplication1.My.Settings.Reset()
+        WindowsApplication1.My.Settings.LogFileLocation = Folder
+        WindowsApplication1.My.Settings.UsersFileLocation = Folder
+        WindowsApplication1.My.Settings.Location = "Bay 2"
+        WindowsApplication1.My.Settings.RollingBackgroundDelay = 1
+        WindowsApplication1.My.Settings.RollingBackgroundAverageTime = 2
+        File.WriteAllText(Path.Combine(Folder, "Users.csv"), """VerbalTag"",""UserName""" & vbCrLf & """alpha"",""Ann""" & vbCrLf & """bravo"",""Bob""" & vbCrLf & """charlie"",""Cat""" & vbCrLf)
+        Port("counts=10")
+        Console.SetIn(New PhraseReader(phrases))
+
+        Dim shown As New ManualResetEventSlim
+        Dim ui As New Thread(Sub()
+                                 Form = New Mainform
+                                 AddHandler Form.Shown, Sub() shown.Set()
+                                 Application.Run(Form)
+                             End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        shown.Wait()
+    End Sub
+
+    ''' <summary>
+    ''' Back on the Start panel with the usual settings and the rolling background established.
+    ''' </summary>
+    Public Sub Reset(Optional ByVal portValues As String = "counts=10")
+        Port(portValues)
+        Ui(Sub()
+               WindowsApplication1.My.Settings.ComPort = 1
+               WindowsApplication1.My.Settings.FindComPort = False
+               WindowsApplication1.My.Settings.UseRollingBackground = True
+               WindowsApplication1.My.Settings.UseCpsAboveBackgroundAlarm = False
+               WindowsApplication1.My.Settings.AlarmFactor = 3
+               WindowsApplication1.My.Settings.CanVoidLastLogEntry = False
+               WindowsApplication1.My.Settings.CountSequence = 0
+               WindowsApplication1.My.Settings.IntegrationPeriod = 2
+               WindowsApplication1.My.Settings.ResultViewingTime = 1
+               If Form.state_radhound.GetPortName() <> "Com1" Then Form.state_radhound.PortChange(1)
+               Form.SetState(Mainform.eHandhoundState.Start)
+           End Sub)
+        WaitFor(Function() Form.lblCounts.Visible AndAlso Not Form.Backgnd.EstablishingBackground)
+    End Sub
+
+    Public Sub Port(ByVal values As String, Optional ByVal name As String = "Com1")
+        File.WriteAllText(Path.Combine(Folder, name), values.Replace(" ", vbLf))
+    End Sub
+
+    Public Sub Say(ByVal phrase As String)
+        phrases.Add(phrase)
+    End Sub
+
+    Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
+        Return CType(Form.Invoke(f), T)
+    End Function
+
+    Public Sub Ui(ByVal a As Action)
+        Form.Invoke(a)
+    End Sub
+
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 15)
+        Dim until As DateTime = DateTime.Now.AddSeconds(seconds)
+        While Not Ui(condition)
+            Assert.True(DateTime.Now < until, "timed out")
+            Thread.Sleep(100)
+        End While
+    End Sub
+
+    Public Function LogLines() As String()
+        Dim log As String = Path.Combine(Folder, "Bay 2 Log.csv")
+        Return If(File.Exists(log), File.ReadAllLines(log), New String() {})
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        phrases.CompleteAdding()
+        Ui(Sub() Form.Close())
+    End Sub
+
+    Private Class PhraseReader
+        Inherits TextReader
+        Private ReadOnly phrases As BlockingCollection(Of String)
+
+        Public Sub New(ByVal phrases As BlockingCollection(Of String))
+            Me.phrases = phrases
+        End Sub
+
+        Public Overrides Function ReadLine() As String
+            Dim phrase As String = Nothing
+            Return If(phrases.TryTake(phrase, Timeout.Infinite), phrase, Nothing)
+        End Function
+    End Class
+
+End Class
+
+<CollectionDefinition("Monitor")>
+Public Class MonitorCollection
+    Implements ICollectionFixture(Of MonitorFixture)
+End Class
