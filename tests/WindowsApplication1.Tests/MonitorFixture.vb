@@ -52,10 +52,37 @@ Public Class MonitorFixture
                WindowsApplication1.My.Settings.CountSequence = 0
                WindowsApplication1.My.Settings.IntegrationPeriod = 2
                WindowsApplication1.My.Settings.ResultViewingTime = 1
+               WindowsApplication1.My.Settings.LogFileLocation = Folder
+               WindowsApplication1.My.Settings.Location = "Bay 2"
+               WindowsApplication1.My.Settings.Save()
                If Form.state_radhound.GetPortName() <> "Com1" Then Form.state_radhound.PortChange(1)
                Form.SetState(Mainform.eHandhoundState.Start)
            End Sub)
-        WaitFor(Function() Form.lblCounts.Visible AndAlso Not Form.Backgnd.EstablishingBackground)
+        Dim rate As String = portValues.Split(" "c)(0).Replace("counts=", "") & " cps"
+        WaitFor(Function() Form.lblCounts.Visible AndAlso Form.lblCounts.Text = rate AndAlso Form.lblBackground.Text = rate AndAlso Not Form.Backgnd.EstablishingBackground)
+    End Sub
+
+    ''' <summary>
+    ''' Start, then pick a user by voice and Continue.
+    ''' </summary>
+    Public Sub StartMonitor(Optional ByVal tag As String = "alpha")
+        Ui(Sub() Form.btnStart.PerformClick())
+        WaitFor(Function() Form.pnlUserSelect.Visible)
+        Say(tag)
+        WaitFor(Function() Form.btnUserOk.Enabled)
+        Say("Continue")
+        WaitFor(Function() Form.pnlcounting.Visible)
+    End Sub
+
+    ''' <summary>
+    ''' Raises a control's Click as a mouse click does.
+    ''' </summary>
+    Public Shared Sub Click(ByVal target As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, New Object() {EventArgs.Empty})
+    End Sub
+
+    Public Sub Key(ByVal c As Char)
+        Ui(Sub() GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form, New Object() {New KeyPressEventArgs(c)}))
     End Sub
 
     Public Sub Port(ByVal values As String, Optional ByVal name As String = "Com1")
@@ -82,8 +109,8 @@ Public Class MonitorFixture
         End While
     End Sub
 
-    Public Function LogLines() As String()
-        Dim log As String = Path.Combine(Folder, "Bay 2 Log.csv")
+    Public Function LogLines(Optional ByVal location As String = "Bay 2") As String()
+        Dim log As String = Path.Combine(Folder, location & " Log.csv")
         Return If(File.Exists(log), File.ReadAllLines(log), New String() {})
     End Function
 
