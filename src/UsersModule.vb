@@ -2,7 +2,7 @@ Module UsersModule
     Public Class User
 
         Public Property VerbalTag As String
-        Public Property userName As String
+        Public Property UserName As String
 
         Public Sub New()
 

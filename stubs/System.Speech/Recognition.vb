@@ -135,12 +135,21 @@ Namespace System.Speech.Recognition
             Dim line As String = Console.In.ReadLine()
             While line IsNot Nothing
                 SyncLock listeners
-                    For Each engine In listeners
-                        engine.Hear(line.Trim())
+                    For Each engine In listeners.ToArray()
+                        Try
+                            engine.Hear(line.Trim())
+                        Catch ex As InvalidOperationException
+                            ' Its program has closed.
+                            listeners.Remove(engine)
+                        End Try
                     Next
                 End SyncLock
                 line = Console.In.ReadLine()
             End While
+            ' The input has ended; the next engine to set its input reads it anew.
+            SyncLock listeners
+                reader = Nothing
+            End SyncLock
         End Sub
 
         Private Sub Hear(ByVal phrase As String)

@@ -116,7 +116,7 @@ Public Class MonitorFixture
 
     Public Sub Dispose() Implements IDisposable.Dispose
         phrases.CompleteAdding()
-        Ui(Sub() Form.Close())
+        If Not Form.IsDisposed Then Ui(Sub() Form.Close())
     End Sub
 
     Private Class PhraseReader
