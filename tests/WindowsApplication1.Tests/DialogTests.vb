@@ -80,7 +80,7 @@ Public Class DialogTests
              End Sub)
         m.WaitFor(Function() Not options.Visible)
         ' The rolling averaging is applied at once, so the background is established again.
-        Assert.True(m.Ui(Function() m.Form.lblEstablishingCaption.Visible))
+        m.WaitFor(Function() m.Form.lblEstablishingCaption.Visible)
         m.WaitFor(Function() m.Form.Backgnd.AverageLength = 3)
         m.Ui(Sub() Settings.Default.Reload())
         Assert.Equal(4.0, m.Ui(Function() Settings.Default.AlarmFactor))

@@ -24,3 +24,56 @@ Public Class StartTests
     End Sub
 
 End Class
+
+''' <summary>
+''' The program itself, in a process of its own with no other window on the display.
+''' </summary>
+Public Class RestartTests
+
+    ''' <summary>
+    ''' A corrupt user settings file, where Mono keeps it.
+    ''' </summary>
+    <Fact>
+    Public Sub ACorruptSettingsFileIsReportedDeletedAndTheProgramRestarts()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "restart-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        For Each built In Directory.GetFiles(Path.GetDirectoryName(GetType(Mainform).Assembly.Location))
+            File.Copy(built, Path.Combine(folder, Path.GetFileName(built)))
+        Next
+        File.WriteAllText(Path.Combine(folder, "Com1"), "counts=10")
+        Dim program As String = Path.Combine(folder, "WindowsApplication1.exe")
+        Dim hash As String = String.Concat(Security.Cryptography.SHA1.Create().ComputeHash(Text.Encoding.UTF8.GetBytes("file://" & program)).Select(Function(b) b.ToString("x2")))
+        Dim settings As String = Path.Combine(folder, "home", ".local", "share", "WindowsApplication1", "WindowsApplication1.exe_Url_" & hash, "user.config")
+        Directory.CreateDirectory(Path.GetDirectoryName(settings))
+        File.WriteAllText(settings, "<configuration><broken")
+
+        Dim start As New ProcessStartInfo("mono", """" & program & """") With {.WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardInput = True}
+        start.EnvironmentVariables("HOME") = Path.Combine(folder, "home")
+        Using first As Process = Process.Start(start)
+            Try
+                Dim message() As String = Windows("Handhound settings file corruption detected")
+                Assert.NotEmpty(message)
+                Assert.True(File.Exists(settings))
+                Process.Start("xdotool", "windowfocus " & message(0) & " key Return").WaitForExit()
+                Assert.True(first.WaitForExit(15000))
+                Assert.False(File.Exists(settings))
+                Assert.NotEmpty(Windows("^Hand Radiation Monitor$"))
+            Finally
+                Process.Start("pkill", "-f " & folder).WaitForExit()
+            End Try
+        End Using
+    End Sub
+
+    Private Shared Function Windows(ByVal title As String) As String()
+        Dim until As DateTime = DateTime.Now.AddSeconds(30)
+        Do
+            Dim search As New ProcessStartInfo("xdotool", "search --name """ & title & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            Using xdotool As Process = Process.Start(search)
+                Dim found() As String = xdotool.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                If found.Length > 0 OrElse DateTime.Now > until Then Return found
+            End Using
+            Threading.Thread.Sleep(200)
+        Loop
+    End Function
+
+End Class
