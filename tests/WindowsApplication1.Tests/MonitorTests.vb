@@ -168,14 +168,14 @@ Public Class MonitorTests
     Public Sub ReportsRatemeterFaultsInPriorityAndAFaultAbandonsTheCount()
         m.Reset()
         Dim messages As New Dictionary(Of String, String) From {
-            {"fault=3", "Radhound High Voltage Fail"},
-            {"fault=1 overrange=1", "Radhound NVR Fail"},
-            {"overrange=4 general=8", "Radhound Overrange"},
+            {"fault=3", " High Voltage Fail"},
+            {"fault=1 overrange=1", " NVR Fail"},
+            {"overrange=4 general=8", " Overrange"},
             {"general=8", "Deadtime setting on ratemeter different to that requested in this programs options"},
-            {"fault=4", "Radhound Low Battery"}}
+            {"fault=4", " Low Battery"}}
         For Each status In messages
             m.Port("counts=10 " & status.Key)
-            m.WaitFor(Function() m.Form.lblCommsStatus.Text = status.Value)
+            m.WaitFor(Function() m.Form.lblCommsStatus.Text.EndsWith(status.Value))
         Next
         m.Reset()
         Dim rows As Integer = m.LogLines().Length

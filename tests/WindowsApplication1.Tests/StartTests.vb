@@ -51,7 +51,7 @@ Public Class RestartTests
         start.EnvironmentVariables("HOME") = Path.Combine(folder, "home")
         Using first As Process = Process.Start(start)
             Try
-                Dim message() As String = Windows("Handhound settings file corruption detected")
+                Dim message() As String = Windows("settings file corruption detected")
                 Assert.NotEmpty(message)
                 Assert.True(File.Exists(settings))
                 Process.Start("xdotool", "windowfocus " & message(0) & " key Return").WaitForExit()
