@@ -14,7 +14,6 @@ Namespace Global
         Inherits System.IO.Ports.SerialPort
 
         Private ReadOnly received As New List(Of Byte)
-        Private sender As Thread
         Private running As Boolean
         Private counter As Byte
 
@@ -37,7 +36,7 @@ Namespace Global
             If running Then Throw New InvalidOperationException("The port is already open.")
             If Not File.Exists(PortName) Then Throw New IOException("The port '" & PortName & "' does not exist.")
             running = True
-            sender = New Thread(AddressOf SendPackets)
+            Dim sender As New Thread(AddressOf SendPackets)
             sender.IsBackground = True
             sender.Start()
         End Sub

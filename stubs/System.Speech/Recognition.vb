@@ -135,13 +135,8 @@ Namespace System.Speech.Recognition
             Dim line As String = Console.In.ReadLine()
             While line IsNot Nothing
                 SyncLock listeners
-                    For Each engine In listeners.ToArray()
-                        Try
-                            engine.Hear(line.Trim())
-                        Catch ex As InvalidOperationException
-                            ' Its program has closed.
-                            listeners.Remove(engine)
-                        End Try
+                    For Each engine In listeners
+                        engine.Hear(line.Trim())
                     Next
                 End SyncLock
                 line = Console.In.ReadLine()

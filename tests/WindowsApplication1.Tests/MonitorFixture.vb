@@ -2,7 +2,7 @@ Imports System.Collections.Concurrent
 Imports System.Threading
 
 ''' <summary>
-''' Runs one Mainform on its own UI thread in a folder of its own, with the ratemeter's port file
+''' Runs one Mainform on the UI thread in a folder of its own, with the ratemeter's port file
 ''' and Users.csv there, and standard input replaced by phrases the tests say.
 ''' </summary>
 Public Class MonitorFixture
@@ -11,6 +11,7 @@ Public Class MonitorFixture
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "monitor-" & Guid.NewGuid().ToString("N"))
     Public Form As Mainform
     Private ReadOnly phrases As New BlockingCollection(Of String)
+    Private Shared host As Control
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
@@ -25,17 +26,34 @@ Public Class MonitorFixture
         Port("counts=10")
         Console.SetIn(New PhraseReader(phrases))
 
-        Dim shown As New ManualResetEventSlim
-        Dim ui As New Thread(Sub()
-                                 Form = New Mainform
-                                 AddHandler Form.Shown, Sub() shown.Set()
-                                 Application.Run(Form)
-                             End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
-        shown.Wait()
+        UiThread().Invoke(New Action(Sub()
+                                         Form = New Mainform
+                                         Form.Show()
+                                     End Sub))
     End Sub
+
+    ''' <summary>
+    ''' One UI thread serves every fixture's form: under Mono the Windows Forms synchronisation
+    ''' context posts to the first thread that ran one, and the speech engine raises its events there.
+    ''' </summary>
+    Private Shared Function UiThread() As Control
+        SyncLock GetType(MonitorFixture)
+            If host Is Nothing Then
+                Dim ready As New ManualResetEventSlim
+                Dim ui As New Thread(Sub()
+                                         host = New Control
+                                         host.CreateControl()
+                                         ready.Set()
+                                         Application.Run()
+                                     End Sub)
+                ui.SetApartmentState(ApartmentState.STA)
+                ui.IsBackground = True
+                ui.Start()
+                ready.Wait()
+            End If
+            Return host
+        End SyncLock
+    End Function
 
     ''' <summary>
     ''' Back on the Start panel with the usual settings and the rolling background established.
@@ -63,11 +81,18 @@ Public Class MonitorFixture
     End Sub
 
     ''' <summary>
+    ''' The Start button, on to the user select panel.
+    ''' </summary>
+    Public Sub PressStart()
+        Ui(Sub() Form.btnStart.PerformClick())
+        WaitFor(Function() Form.pnlUserSelect.Visible)
+    End Sub
+
+    ''' <summary>
     ''' Start, then pick a user by voice and Continue.
     ''' </summary>
     Public Sub StartMonitor(Optional ByVal tag As String = "alpha")
-        Ui(Sub() Form.btnStart.PerformClick())
-        WaitFor(Function() Form.pnlUserSelect.Visible)
+        PressStart()
         Say(tag)
         WaitFor(Function() Form.btnUserOk.Enabled)
         Say("Continue")

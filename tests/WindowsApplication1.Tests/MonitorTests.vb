@@ -35,8 +35,7 @@ Public Class MonitorTests
     <Fact>
     Public Sub SelectsAUserByClickAndByVoice()
         m.Reset()
-        m.Ui(Sub() m.Form.btnStart.PerformClick())
-        m.WaitFor(Function() m.Form.pnlUserSelect.Visible)
+        m.PressStart()
         Assert.Equal("Cat", m.Ui(Function() m.Form.dgvUsersSelect.Rows(2).Cells("UserName").Value))
         Assert.False(m.Ui(Function() m.Form.btnUserOk.Enabled))
         m.Ui(Sub()
@@ -57,8 +56,7 @@ Public Class MonitorTests
     <Fact>
     Public Sub UserSelectTimesOutToStart()
         m.Reset()
-        m.Ui(Sub() m.Form.btnStart.PerformClick())
-        m.WaitFor(Function() m.Form.pnlUserSelect.Visible)
+        m.PressStart()
         Threading.Thread.Sleep(18000)
         Assert.True(m.Ui(Function() m.Form.pnlUserSelect.Visible))
         m.WaitFor(Function() m.Form.pnlStart.Visible, 5)
