@@ -118,12 +118,20 @@ Public Class MonitorFixture
         phrases.Add(phrase)
     End Sub
 
+    ''' <summary>
+    ''' Runs on the UI thread; a UI thread held up fails the test rather than the whole run.
+    ''' </summary>
     Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
-        Return CType(Form.Invoke(f), T)
+        Dim running As IAsyncResult = Form.BeginInvoke(f)
+        Assert.True(running.AsyncWaitHandle.WaitOne(60000), "the UI thread did not answer")
+        Return CType(Form.EndInvoke(running), T)
     End Function
 
     Public Sub Ui(ByVal a As Action)
-        Form.Invoke(a)
+        Ui(Function()
+               a()
+               Return True
+           End Function)
     End Sub
 
     Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Integer = 15)

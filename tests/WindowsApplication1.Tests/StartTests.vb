@@ -47,15 +47,24 @@ Public Class RestartTests
         Directory.CreateDirectory(Path.GetDirectoryName(settings))
         File.WriteAllText(settings, "<configuration><broken")
 
-        Dim start As New ProcessStartInfo("mono", """" & program & """") With {.WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardInput = True}
+        ' Its own temporary folder too, where the single-instance pipe lies, so that no other
+        ' instance of the program takes the restart over; its output goes to the test, not the runner.
+        Dim start As New ProcessStartInfo("mono", """" & program & """") With {.WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True}
         start.EnvironmentVariables("HOME") = Path.Combine(folder, "home")
+        start.EnvironmentVariables("TMPDIR") = folder
         Using first As Process = Process.Start(start)
             Try
+                first.BeginOutputReadLine()
+                first.BeginErrorReadLine()
                 Dim message() As String = Windows("settings file corruption detected")
                 Assert.NotEmpty(message)
                 Assert.True(File.Exists(settings))
-                Process.Start("xdotool", "windowfocus " & message(0) & " key Return").WaitForExit()
-                Assert.True(first.WaitForExit(15000))
+                ' The message box takes the key once it is mapped.
+                For press As Integer = 1 To 15
+                    Process.Start("xdotool", "windowfocus " & message(0) & " key Return").WaitForExit()
+                    If first.WaitForExit(1000) Then Exit For
+                Next
+                Assert.True(first.HasExited)
                 Assert.False(File.Exists(settings))
                 Assert.NotEmpty(Windows("^Hand Radiation Monitor$"))
             Finally
