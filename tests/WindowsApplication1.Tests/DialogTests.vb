@@ -133,6 +133,7 @@ Public Class DialogTests
         m.Ui(Sub() MonitorFixture.Click(m.Form.btnManualBackground))
         m.WaitFor(Function() m.Form.lblBackgroundSecondsRemaining.Text = "1 seconds remaining")
         m.WaitFor(Function() m.Form.btnManualBackground.Text = "Start Background Update")
+        m.Ui(Sub() Settings.Default.Reload())
         Assert.Equal(10.0, m.Ui(Function() Settings.Default.ManualBackgroundCountsPerSec))
         Assert.Equal("Last Background : " & Now.ToString("ddd d MMM yyyy"), m.Ui(Function() m.Form.lblBackgroundLastUpdated.Text).Substring(0, 18 + Now.ToString("ddd d MMM yyyy").Length))
 

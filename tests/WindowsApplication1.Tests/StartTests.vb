@@ -35,23 +35,9 @@ Public Class RestartTests
     ''' </summary>
     <Fact>
     Public Sub ACorruptSettingsFileIsReportedDeletedAndTheProgramRestarts()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "restart-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        For Each built In Directory.GetFiles(Path.GetDirectoryName(GetType(Mainform).Assembly.Location))
-            File.Copy(built, Path.Combine(folder, Path.GetFileName(built)))
-        Next
-        File.WriteAllText(Path.Combine(folder, "Com1"), "counts=10")
-        Dim program As String = Path.Combine(folder, "WindowsApplication1.exe")
-        Dim hash As String = String.Concat(Security.Cryptography.SHA1.Create().ComputeHash(Text.Encoding.UTF8.GetBytes("file://" & program)).Select(Function(b) b.ToString("x2")))
-        Dim settings As String = Path.Combine(folder, "home", ".local", "share", "WindowsApplication1", "WindowsApplication1.exe_Url_" & hash, "user.config")
-        Directory.CreateDirectory(Path.GetDirectoryName(settings))
+        Dim settings As String = Nothing
+        Dim start As ProcessStartInfo = Program(settings)
         File.WriteAllText(settings, "<configuration><broken")
-
-        ' Its own temporary folder too, where the single-instance pipe lies, so that no other
-        ' instance of the program takes the restart over; its output goes to the test, not the runner.
-        Dim start As New ProcessStartInfo("mono", """" & program & """") With {.WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True}
-        start.EnvironmentVariables("HOME") = Path.Combine(folder, "home")
-        start.EnvironmentVariables("TMPDIR") = folder
         Using first As Process = Process.Start(start)
             Try
                 first.BeginOutputReadLine()
@@ -68,10 +54,62 @@ Public Class RestartTests
                 Assert.False(File.Exists(settings))
                 Assert.NotEmpty(Windows("^Hand Radiation Monitor$"))
             Finally
-                Process.Start("pkill", "-f " & folder).WaitForExit()
+                Process.Start("pkill", "-f " & start.WorkingDirectory).WaitForExit()
             End Try
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Configure, Exit by the mouse: the settings read are saved for the next start, the one
+    ''' changed and those left at their defaults.
+    ''' </summary>
+    <Fact>
+    Public Sub SettingsAreKeptWhenTheProgramExits()
+        Dim settings As String = Nothing
+        Dim start As ProcessStartInfo = Program(settings)
+        File.WriteAllText(settings, "<configuration><userSettings><WindowsApplication1.My.MySettings><setting name=""Location"" serializeAs=""String""><value>Bay 7</value></setting></WindowsApplication1.My.MySettings></userSettings></configuration>")
+        Using running As Process = Process.Start(start)
+            Try
+                running.BeginOutputReadLine()
+                running.BeginErrorReadLine()
+                Dim window As String = Windows("^Hand Radiation Monitor$")(0)
+                For attempt As Integer = 1 To 5
+                    Process.Start("xdotool", "key --window " & window & " a sleep 1 mousemove --window " & window & " 70 22 click 1 sleep 1 mousemove --window " & window & " 63 98 click 1").WaitForExit()
+                    If running.WaitForExit(3000) Then Exit For
+                Next
+                Assert.True(running.HasExited)
+                Dim saved As String = File.ReadAllText(settings)
+                Assert.Matches("""Location""[^>]*>\s*<value>Bay 7</value>", saved)
+                Assert.Matches("""UsersFileLocation""[^>]*>\s*<value>\.</value>", saved)
+            Finally
+                Process.Start("pkill", "-f " & start.WorkingDirectory).WaitForExit()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The program copied to a folder of its own with the port file there, and the path of its
+    ''' user settings file. The folder is its home and temporary folder too, where the
+    ''' single-instance pipe lies, so that no other instance of the program takes a restart over;
+    ''' its output goes to the test, not the runner.
+    ''' </summary>
+    Private Shared Function Program(ByRef settings As String) As ProcessStartInfo
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "program-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        For Each built In Directory.GetFiles(Path.GetDirectoryName(GetType(Mainform).Assembly.Location))
+            File.Copy(built, Path.Combine(folder, Path.GetFileName(built)))
+        Next
+        File.WriteAllText(Path.Combine(folder, "Com1"), "counts=10")
+        Dim exe As String = Path.Combine(folder, "WindowsApplication1.exe")
+        Dim hash As String = String.Concat(Security.Cryptography.SHA1.Create().ComputeHash(Text.Encoding.UTF8.GetBytes("file://" & exe)).Select(Function(b) b.ToString("x2")))
+        settings = Path.Combine(folder, "home", ".local", "share", "WindowsApplication1", "WindowsApplication1.exe_Url_" & hash, "user.config")
+        Directory.CreateDirectory(Path.GetDirectoryName(settings))
+
+        Dim start As New ProcessStartInfo("mono", """" & exe & """") With {.WorkingDirectory = folder, .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        start.EnvironmentVariables("HOME") = Path.Combine(folder, "home")
+        start.EnvironmentVariables("TMPDIR") = folder
+        Return start
+    End Function
 
     Private Shared Function Windows(ByVal title As String) As String()
         Dim until As DateTime = DateTime.Now.AddSeconds(30)
