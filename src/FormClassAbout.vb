@@ -39,11 +39,12 @@ Public Class FormClassAbout
     End Sub
 
     ''' <summary>
-    ''' Clicks on a label don't raise the form's Click, so each label is listed. Hide keeps the
-    ''' instance for reuse.
+    ''' Clicks on a label don't raise the form's Click, so each label is listed. The dialog result
+    ''' ends ShowDialog with the main window enabled again; Hide keeps the instance for reuse.
     ''' </summary>
     Private Sub FormClassAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Click, lblLogo.Click, lblWebsite.Click, lblTelephone.Click, lblVersionCaption.Click, lblVersion.Click, lblCopyright.Click, lblProductName.Click, lblDescription.Click
         ' Why don't we make clicking anywhere selz an excuse to close it. Much easier than having to shut it too.
+        Me.DialogResult = DialogResult.Cancel
         Me.Hide()
     End Sub
 End Class

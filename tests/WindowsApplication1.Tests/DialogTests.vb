@@ -110,6 +110,7 @@ Public Class DialogTests
         Assert.StartsWith("Copyright", m.Ui(Function() about.lblCopyright.Text))
         m.Ui(Sub() MonitorFixture.Click(about.lblVersion))
         m.WaitFor(Function() Not about.Visible)
+        Assert.True(m.Ui(Function() m.Form.Enabled))
     End Sub
 
     <Fact>
