@@ -180,7 +180,9 @@ Public Class Mainform
         CountIntegrationTimer.Interval = 100
         CountIntegrationTimer.Enabled = True
 
-        'Update the users list
+        'Update the users list; read before the grids are bound, as Mono's grid adds a blank
+        'user to a list that fills after binding
+        ReadCSVFileToUsersList(usersList, My.Settings.UsersFileLocation & "\" & UsersFileName)
         UsersBindingSource.DataSource = usersList
         frmUsers.dgvUsersEdit.DataSource = UsersBindingSource
         selectBindingSource.DataSource = usersList

@@ -54,10 +54,7 @@ Public Class DialogTests
              End Sub)
         m.Ui(Sub() editor.btnUsersEditOK.PerformClick())
         m.WaitFor(Function() Not editor.Visible)
-        Dim saved As String = File.ReadAllText(users)
-        Assert.Contains("""alpha"",""Anne""", saved)
-        Assert.Contains("""delta"",""Dan""", saved)
-        Assert.DoesNotContain("bravo", saved)
+        Assert.Equal(original.Replace("Ann", "Anne").Replace("""bravo"",""Bob""" & vbCrLf, "") & """delta"",""Dan""" & vbCrLf, File.ReadAllText(users))
         Assert.Equal("Anne", m.Ui(Function() m.Form.dgvUsersSelect.Rows(0).Cells("UserName").Value))
 
         File.WriteAllText(users, original)

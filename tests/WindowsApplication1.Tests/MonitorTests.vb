@@ -36,6 +36,7 @@ Public Class MonitorTests
     Public Sub SelectsAUserByClickAndByVoice()
         m.Reset()
         m.PressStart()
+        Assert.Equal(3, m.Ui(Function() m.Form.dgvUsersSelect.Rows.Count))
         Assert.Equal("Cat", m.Ui(Function() m.Form.dgvUsersSelect.Rows(2).Cells("UserName").Value))
         Assert.False(m.Ui(Function() m.Form.btnUserOk.Enabled))
         m.Ui(Sub()

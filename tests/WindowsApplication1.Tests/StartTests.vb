@@ -60,24 +60,29 @@ Public Class RestartTests
     End Sub
 
     ''' <summary>
-    ''' Configure, Exit by the mouse: the settings read are saved for the next start, the one
-    ''' changed and those left at their defaults.
+    ''' By the mouse: Configure, Edit Users, OK with no change, then Configure, Exit. The users file
+    ''' is left as it was, and the settings read are saved for the next start, the one changed and
+    ''' those left at their defaults.
     ''' </summary>
     <Fact>
-    Public Sub SettingsAreKeptWhenTheProgramExits()
+    Public Sub EditUsersOkAndExitKeepTheUsersAndTheSettings()
         Dim settings As String = Nothing
         Dim start As ProcessStartInfo = Program(settings)
         File.WriteAllText(settings, "<configuration><userSettings><WindowsApplication1.My.MySettings><setting name=""Location"" serializeAs=""String""><value>Bay 7</value></setting></WindowsApplication1.My.MySettings></userSettings></configuration>")
+        Dim users As String = """VerbalTag"",""UserName""" & vbCrLf & """alpha"",""Ann""" & vbCrLf & """bravo"",""Bob""" & vbCrLf
+        File.WriteAllText(Path.Combine(start.WorkingDirectory, "Users.csv"), users)
         Using running As Process = Process.Start(start)
             Try
                 running.BeginOutputReadLine()
                 running.BeginErrorReadLine()
-                Dim window As String = Windows("^Hand Radiation Monitor$")(0)
+                Dim w As String = Windows("^Hand Radiation Monitor$")(0)
+                Dim configure As String = "key --window " & w & " a sleep 1 mousemove --window " & w & " 70 22 click 1 sleep 1 mousemove --window " & w
                 For attempt As Integer = 1 To 5
-                    Process.Start("xdotool", "key --window " & window & " a sleep 1 mousemove --window " & window & " 70 22 click 1 sleep 1 mousemove --window " & window & " 63 98 click 1").WaitForExit()
+                    Process.Start("xdotool", configure & " 87 55 click 1 sleep 2 search --name ""^Edit Users$"" mousemove --window %1 783 502 click 1 sleep 1 " & configure & " 63 98 click 1").WaitForExit(30000)
                     If running.WaitForExit(3000) Then Exit For
                 Next
                 Assert.True(running.HasExited)
+                Assert.Equal(users, File.ReadAllText(Path.Combine(start.WorkingDirectory, "Users.csv")))
                 Dim saved As String = File.ReadAllText(settings)
                 Assert.Matches("""Location""[^>]*>\s*<value>Bay 7</value>", saved)
                 Assert.Matches("""UsersFileLocation""[^>]*>\s*<value>\.</value>", saved)
