@@ -106,8 +106,7 @@ Public Class DialogTests
         Assert.Equal("1.0.0.0", m.Ui(Function() about.lblVersion.Text))
         Assert.StartsWith("Copyright", m.Ui(Function() about.lblCopyright.Text))
         m.Ui(Sub() MonitorFixture.Click(about.lblVersion))
-        m.WaitFor(Function() Not about.Visible)
-        Assert.True(m.Ui(Function() m.Form.Enabled))
+        m.WaitFor(Function() Not about.Visible AndAlso m.Form.Enabled)
     End Sub
 
     <Fact>
