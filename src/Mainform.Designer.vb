@@ -421,6 +421,7 @@ Partial Class Mainform
         DataGridViewCellStyle6.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle6.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.dgvUsersSelect.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle6
+        Me.dgvUsersSelect.ColumnHeadersHeight = 50
         Me.dgvUsersSelect.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         DataGridViewCellStyle7.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle7.BackColor = System.Drawing.SystemColors.Window
@@ -442,7 +443,7 @@ Partial Class Mainform
         Me.dgvUsersSelect.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
         DataGridViewCellStyle8.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.dgvUsersSelect.RowsDefaultCellStyle = DataGridViewCellStyle8
-        Me.dgvUsersSelect.RowTemplate.Height = 30
+        Me.dgvUsersSelect.RowTemplate.Height = 40
         Me.dgvUsersSelect.RowTemplate.ReadOnly = True
         Me.dgvUsersSelect.RowTemplate.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.dgvUsersSelect.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
@@ -624,10 +625,10 @@ Partial Class Mainform
         '
         Me.lblResult.BackColor = System.Drawing.Color.Transparent
         Me.lblResult.Font = New System.Drawing.Font("Microsoft Sans Serif", 72.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.lblResult.Location = New System.Drawing.Point(11, 132)
+        Me.lblResult.Location = New System.Drawing.Point(11, 120)
         Me.lblResult.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lblResult.Name = "lblResult"
-        Me.lblResult.Size = New System.Drawing.Size(609, 117)
+        Me.lblResult.Size = New System.Drawing.Size(609, 141)
         Me.lblResult.TabIndex = 0
         Me.lblResult.Text = "OK"
         Me.lblResult.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

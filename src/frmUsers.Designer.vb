@@ -76,6 +76,7 @@ Partial Class frmUsers
         DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.dgvUsersEdit.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
+        Me.dgvUsersEdit.ColumnHeadersHeight = 40
         Me.dgvUsersEdit.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
@@ -106,6 +107,7 @@ Partial Class frmUsers
         DataGridViewCellStyle4.SelectionBackColor = System.Drawing.Color.Silver
         DataGridViewCellStyle4.SelectionForeColor = System.Drawing.Color.Black
         Me.dgvUsersEdit.RowsDefaultCellStyle = DataGridViewCellStyle4
+        Me.dgvUsersEdit.RowTemplate.Height = 40
         Me.dgvUsersEdit.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.dgvUsersEdit.ShowEditingIcon = False
         Me.dgvUsersEdit.Size = New System.Drawing.Size(527, 333)
