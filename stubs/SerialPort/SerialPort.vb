@@ -76,10 +76,13 @@ Namespace Global
         Private Function ReadPortFile() As Dictionary(Of String, Double)
             Dim values As New Dictionary(Of String, Double) From {{"counts", 0}, {"general", 0}, {"fault", 0}, {"overrange", 0}, {"cts", 1}}
             Try
-                For Each line In File.ReadAllLines(PortName)
-                    Dim parts() As String = line.Split("="c)
-                    If parts.Length = 2 Then values(parts(0).Trim().ToLower()) = Double.Parse(parts(1), Globalization.CultureInfo.InvariantCulture)
-                Next
+                ' Shared for writing, so that the port file can be rewritten while it is read.
+                Using reader As New StreamReader(New FileStream(PortName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite Or FileShare.Delete))
+                    For Each line In reader.ReadToEnd().Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                        Dim parts() As String = line.Split("="c)
+                        If parts.Length = 2 Then values(parts(0).Trim().ToLower()) = Double.Parse(parts(1), Globalization.CultureInfo.InvariantCulture)
+                    Next
+                End Using
             Catch ex As Exception
             End Try
             Return values
