@@ -53,7 +53,6 @@ Public Class Mainform
     Public ai As AssemblyInfo
     Private recogniser As SpeechRecogniser
 
-    Public UsersBindingSource As New BindingSource()
     Private selectBindingSource As New BindingSource()
 
     Private SpeechTagChoices As New System.Speech.Recognition.Choices
@@ -180,11 +179,10 @@ Public Class Mainform
         CountIntegrationTimer.Interval = 100
         CountIntegrationTimer.Enabled = True
 
-        'Update the users list; read before the grids are bound, as Mono's grid adds a blank
-        'user to a list that fills after binding
-        ReadCSVFileToUsersList(usersList, My.Settings.UsersFileLocation & "\" & UsersFileName)
-        UsersBindingSource.DataSource = usersList
-        frmUsers.dgvUsersEdit.DataSource = UsersBindingSource
+        'Update the users list; the edit grid stays unbound (dialogUsers fills and reads it), as
+        'Mono's grid faults when a typed new row is added to a bound list
+        frmUsers.dgvUsersEdit.Columns.Add("VerbalTag", "VerbalTag")
+        frmUsers.dgvUsersEdit.Columns.Add("UserName", "UserName")
         selectBindingSource.DataSource = usersList
         dgvUsersSelect.DataSource = selectBindingSource
         UpdateUserList()
@@ -230,7 +228,15 @@ Public Class Mainform
         StartDisplay()
     End Sub
     Public Sub dialogUsers()
+        frmUsers.dgvUsersEdit.Rows.Clear()
+        For Each aUser As User In usersList
+            frmUsers.dgvUsersEdit.Rows.Add(aUser.VerbalTag, aUser.UserName)
+        Next
         If frmUsers.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            usersList.Clear()
+            For Each row As DataGridViewRow In frmUsers.dgvUsersEdit.Rows
+                If Not row.IsNewRow Then usersList.Add(New User(row.Cells("VerbalTag").Value, row.Cells("UserName").Value))
+            Next
             ' The users file is written only on OK. UpdateUserList rereads it either way.
             WriteCSVFromUsersList(usersList, My.Settings.UsersFileLocation & "\" & UsersFileName)
         End If
@@ -239,11 +245,6 @@ Public Class Mainform
 
     Public Sub UpdateUserList()
         ReadCSVFileToUsersList(usersList, My.Settings.UsersFileLocation & "\" & UsersFileName)
-        Try
-            UsersBindingSource.ResetBindings(False)
-        Catch ex As Exception
-
-        End Try
         Try
             selectBindingSource.ResetBindings(False)
             dgvUsersSelect.Columns("VerbalTag").HeaderText = "Tag"

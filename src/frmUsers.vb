@@ -59,6 +59,20 @@ Public Class frmUsers
 
     End Sub
 
+    Private Sub dgvUsersEdit_KeyDown(sender As Object, e As KeyEventArgs) Handles dgvUsersEdit.KeyDown
+
+        ' Mono's grid deletes the selected row on Delete without raising UserDeletingRow, so there
+        ' the prompt is asked here, the grid deletes the row only on Yes, and the grid takes back
+        ' the focus that the closed prompt leaves nowhere.
+        If e.KeyCode = Keys.Delete AndAlso Type.GetType("Mono.Runtime") IsNot Nothing AndAlso dgvUsersEdit.SelectedRows.Count > 0 AndAlso Not dgvUsersEdit.SelectedRows(0).IsNewRow Then
+            Dim deleting As New DataGridViewRowCancelEventArgs(dgvUsersEdit.SelectedRows(0))
+            dgvUsersEdit_UserDeletingRow(sender, deleting)
+            dgvUsersEdit.AllowUserToDeleteRows = Not deleting.Cancel
+            dgvUsersEdit.Focus()
+        End If
+
+    End Sub
+
     Private Sub frmUsers_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
 
         dgvUsersEdit.Focus()

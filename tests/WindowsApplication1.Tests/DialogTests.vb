@@ -30,6 +30,15 @@ Public Class DialogTests
         m.Ui(Sub() m.Form.timMenuStrip.Interval = 120000)
     End Sub
 
+    ''' <summary>
+    ''' Keys typed once the window of that title shows: the keyboard stays with Edit Users, and its
+    ''' prompt takes them while it is open.
+    ''' </summary>
+    Private Shared Sub Press(ByVal title As String, ByVal keys As String)
+        Process.Start("xdotool", "search --sync --onlyvisible --name ""^" & title & "$""").WaitForExit(30000)
+        Process.Start("xdotool", "key " & keys).WaitForExit()
+    End Sub
+
     <Fact>
     Public Sub EditUsersWritesTheFileOnOkOnly()
         m.Reset()
@@ -44,14 +53,20 @@ Public Class DialogTests
         Assert.Equal(original, File.ReadAllText(users))
         Assert.Equal("Ann", m.Ui(Function() m.Form.dgvUsersSelect.Rows(0).Cells("UserName").Value))
 
+        ' A user typed into the new row, and Delete on bravo answered No, then Yes.
         Choose(m.Form.EditUsersToolStripMenuItem, editor)
+        Process.Start("xdotool", "search --onlyvisible --name ""^Edit Users$"" windowfocus --sync %1").WaitForExit(30000)
         m.Ui(Sub()
                  editor.dgvUsersEdit.Rows(0).Cells("UserName").Value = "Anne"
-                 m.Form.UsersBindingSource.Add(New UsersModule.User("delta", "Dan"))
-                 editor.dgvUsersEdit.CurrentCell = editor.dgvUsersEdit.Rows(1).Cells(0)
-                 ' The delete key, as the grid handles it.
-                 GetType(DataGridView).GetMethod("ProcessDeleteKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(editor.dgvUsersEdit, New Object() {Keys.Delete})
+                 editor.dgvUsersEdit.CurrentCell = editor.dgvUsersEdit.Rows(editor.dgvUsersEdit.NewRowIndex).Cells(0)
              End Sub)
+        Press("Edit Users", "d e l t a Tab D a n Return")
+        m.Ui(Sub() editor.dgvUsersEdit.CurrentCell = editor.dgvUsersEdit.Rows(1).Cells(0))
+        For Each answer As String In {"Tab Return", "Return"}
+            Press("Edit Users", "Delete")
+            Press("Delete User", answer)
+            m.WaitFor(Function() editor.Enabled)
+        Next
         m.Ui(Sub() editor.btnUsersEditOK.PerformClick())
         m.WaitFor(Function() Not editor.Visible)
         Assert.Equal(original.Replace("Ann", "Anne").Replace("""bravo"",""Bob""" & vbCrLf, "") & """delta"",""Dan""" & vbCrLf, File.ReadAllText(users))
