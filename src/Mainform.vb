@@ -1122,7 +1122,8 @@ Public Class Mainform
     End Sub
 
     Private Sub btnResultOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResultOK.Click
-        SetState(eHandhoundState.Log)
+        ' OK moves on as the timeout does: to the next count of a sequence, or to Log after the last.
+        timPanelTimer_Tick(sender, e)
     End Sub
 
     Private Sub btnCountingCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCountingCancel.Click, btnVoidLastReading.Click

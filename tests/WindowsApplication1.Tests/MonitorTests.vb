@@ -119,13 +119,22 @@ Public Class MonitorTests
     <Fact>
     Public Sub CountsPpeThenBothHands()
         m.Reset()
-        m.Ui(Sub() Settings.Default.CountSequence = 2)
+        m.Ui(Sub()
+                 Settings.Default.CountSequence = 2
+                 Settings.Default.ResultViewingTime = 25
+             End Sub)
         m.StartMonitor()
         Assert.StartsWith("Counting PPE", m.Ui(Function() m.Form.lblCounting.Text))
         m.WaitFor(Function() m.Form.pnlResult.Visible AndAlso m.Form.lblResultSequence.Text = "Personal protection Equipment")
-        m.WaitFor(Function() m.Form.lblCounting.Text.StartsWith("Counting Left Hand"))
-        m.WaitFor(Function() m.Form.lblCounting.Text.StartsWith("Counting Right Hand"))
-        m.WaitFor(Function() m.Form.pnlStart.Visible, 20)
+        ' OK on each result moves on at once: to the next count, and after the last to the log.
+        ' The designer hides the button, so it is clicked as it would be where shown.
+        For Each nextCount As String In {"Counting Left Hand", "Counting Right Hand"}
+            m.Ui(Sub() MonitorFixture.Click(m.Form.btnResultOK))
+            m.WaitFor(Function() m.Form.pnlcounting.Visible AndAlso m.Form.lblCounting.Text.StartsWith(nextCount))
+            m.WaitFor(Function() m.Form.pnlResult.Visible)
+        Next
+        m.Ui(Sub() MonitorFixture.Click(m.Form.btnResultOK))
+        m.WaitFor(Function() m.Form.pnlStart.Visible)
         Assert.StartsWith("""Bay 2"",""Ann"",""False"",""10"",""False"",""10"",""False"",""10"",""2"",""30"",", m.LogLines().Last())
     End Sub
 
