@@ -451,6 +451,16 @@ Public Class Mainform
                 btnVoidLastReading.Enabled = My.Settings.ShowCancelCountingButton
                 btnVoidLastReading.Visible = My.Settings.ShowCancelCountingButton
                 voidLast = False
+                ' Cleared for each monitor, so a voided or cut short count, of any sequence, logs
+                ' zero rather than an earlier user's reading.
+                MaxCountUnitary = 0
+                HighAlarmUnitary = False
+                MaxCountPPE = 0
+                HighAlarmPPE = False
+                MaxCountLH = 0
+                HighAlarmLH = False
+                MaxCountRH = 0
+                HighAlarmRH = False
                 pnlUserSelect.Visible = True
                 CreateSpeechTagChoices(Choices)
                 Choices.Add(cancelselect)
@@ -471,18 +481,6 @@ Public Class Mainform
                 pnlcounting.Visible = True
                 Choices.Add(cancelCounting)
                 recogniser.Recognise(Choices)
-
-
-                ' Only the unitary path clears these, so a voided unitary count logs zero rather
-                ' than an earlier user's reading.
-                MaxCountUnitary = 0
-                HighAlarmUnitary = False
-                MaxCountPPE = 0
-                HighAlarmPPE = False
-                MaxCountLH = 0
-                HighAlarmLH = False
-                MaxCountRH = 0
-                HighAlarmRH = False
 
                 AppStartCounting()
 
