@@ -238,7 +238,9 @@ Public Class Mainform
                 If Not row.IsNewRow Then usersList.Add(New User(row.Cells("VerbalTag").Value, row.Cells("UserName").Value))
             Next
             ' The users file is written only on OK. UpdateUserList rereads it either way.
-            WriteCSVFromUsersList(usersList, My.Settings.UsersFileLocation & "\" & UsersFileName)
+            If Not WriteCSVFromUsersList(usersList, My.Settings.UsersFileLocation & "\" & UsersFileName) Then
+                MessageBox.Show("The users file could not be saved, so the changes are lost.", "Users Not Saved", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
         End If
         UpdateUserList()
     End Sub

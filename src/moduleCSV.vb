@@ -64,10 +64,10 @@ Module moduleCSV
         Return True
 
     End Function
-    Sub WriteCSVFromUsersList(ByVal list As List(Of UsersModule.User), ByVal csvNameWithExt As String)
+    Function WriteCSVFromUsersList(ByVal list As List(Of UsersModule.User), ByVal csvNameWithExt As String) As Boolean
 
         Try
-            ' The file is overwritten, not appended. Any failure here is swallowed silently.
+            ' The file is overwritten, not appended. Any failure returns False, as WriteLogToCSV does.
             Using writer As StreamWriter = New StreamWriter(csvNameWithExt)
 
                 'header
@@ -84,9 +84,10 @@ Module moduleCSV
                 Dim f As String
                 For Each dbitem As UsersModule.User In list
                     For p = 1 To templogproperties.Count
-                        ' Commas become spaces, so "Smith, J" is saved as "Smith  J". A value of
-                        ' Nothing is written as "".
-                        f = Convert.ToString(dbitem.GetType().GetProperty(templogproperties(p - 1).Name).GetValue(dbitem, Nothing)).Replace(",", " ")
+                        ' Commas become spaces, so "Smith, J" is saved as "Smith  J", and a quote is
+                        ' doubled, as the reader expects inside quotes. A value of Nothing is written
+                        ' as "".
+                        f = Convert.ToString(dbitem.GetType().GetProperty(templogproperties(p - 1).Name).GetValue(dbitem, Nothing)).Replace(",", " ").Replace(Chr(34), Chr(34) & Chr(34))
                         writer.Write(Chr(34) & f & Chr(34))
                         If p <> templogproperties.Count Then writer.Write(",")
                     Next
@@ -95,9 +96,11 @@ Module moduleCSV
             End Using
 
         Catch
-
+            Return False
         End Try
 
-    End Sub
+        Return True
+
+    End Function
 
 End Module

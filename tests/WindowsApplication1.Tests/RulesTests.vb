@@ -50,13 +50,16 @@ Public Class RulesTests
     <Fact>
     Public Sub UsersFileRoundTripsAndAnUnreadableRecordEmptiesTheList()
         Dim usersFile As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
-        WriteCSVFromUsersList(New List(Of User) From {New User("alpha", "Smith, J"), New User("bravo", Nothing)}, usersFile)
-        Assert.Equal({"""VerbalTag"",""UserName""", """alpha"",""Smith  J""", """bravo"","""""}, File.ReadAllLines(usersFile))
+        Assert.True(WriteCSVFromUsersList(New List(Of User) From {New User("alpha", "Smith, J ""Jo"""), New User("bravo", Nothing)}, usersFile))
+        Assert.Equal({"""VerbalTag"",""UserName""", """alpha"",""Smith  J """"Jo""""""", """bravo"","""""}, File.ReadAllLines(usersFile))
 
         Dim users As New List(Of User) From {New User("old", "Old")}
         ReadCSVFileToUsersList(users, usersFile)
         Assert.Equal({"alpha", "bravo"}, users.Select(Function(u) u.VerbalTag))
-        Assert.Equal("Smith  J", users(0).UserName)
+        Assert.Equal("Smith  J ""Jo""", users(0).UserName)
+
+        ' A file that cannot be written, here a folder, is reported.
+        Assert.False(WriteCSVFromUsersList(users, Path.GetTempPath()))
 
         File.AppendAllText(usersFile, """lonely""" & vbCrLf)
         ReadCSVFileToUsersList(users, usersFile)
