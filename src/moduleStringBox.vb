@@ -176,7 +176,7 @@ Module moduleStringBox
         index = 0
         baseindex = 0
 
-        While (index + delimiter.Length) < expression.Length
+        While (index + delimiter.Length) <= expression.Length
             ' With ignoreCase the comparison is culture-sensitive.
             If String.Compare(expression.Substring(index, delimiter.Length), delimiter, ignoreCase) = 0 Then
                 tempstring = expression.Substring(baseindex, (index - baseindex))

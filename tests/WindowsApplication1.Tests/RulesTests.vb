@@ -71,4 +71,9 @@ Public Class RulesTests
         Assert.Empty(users)
     End Sub
 
+    <Fact>
+    Public Sub StringBoxSplitSplitsAtATrailingDelimiter()
+        Assert.Equal({"a", "b"}, moduleStringBox.StringBoxSplit("a,b,", ",", False, False))
+    End Sub
+
 End Class
