@@ -681,9 +681,9 @@ Public Class classRadHoundStreamData
     ''' </summary>
     Public Sub csvParseRecord(ByVal record() As String, ByVal offset As Integer)
         ' The TryParseExact result is not checked; on failure the out argument sets
-        ' packet_datestamp to DateTime.MinValue. With a null provider, the '/' and ':' in the
-        ' pattern are the current culture's separators.
-        Date.TryParseExact(record(offset + FIELDINDEX_DATESTAMP), "dd/MM/yyyy HH:mm:ss", Nothing, Globalization.DateTimeStyles.AssumeLocal, packet_datestamp)
+        ' packet_datestamp to DateTime.MinValue. The pattern is csvRecord's, tenths included. With
+        ' a null provider, the '/' and ':' in the pattern are the current culture's separators.
+        Date.TryParseExact(record(offset + FIELDINDEX_DATESTAMP), "dd/MM/yyyy HH:mm:ss.f", Nothing, Globalization.DateTimeStyles.AssumeLocal, packet_datestamp)
         ' UInt16 parsing keeps these columns within 0 to 65535 before they widen into Integer.
         ' Integer and float parsing with default styles accepts the space that csvRecord writes
         ' after each comma.

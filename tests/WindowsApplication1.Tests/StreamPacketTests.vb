@@ -40,4 +40,13 @@ Public Class StreamPacketTests
         Assert.Equal(classRadHoundStreamData.enumPacketParseResult.Error_ParseException, packet.ParseResult)
     End Sub
 
+    <Fact>
+    Public Sub ACsvRecordReadsBackWithItsDatestamp()
+        Dim packet As New classRadHoundStreamData
+        Assert.True(packet.strParse(PacketLine(42.5F, 2)))
+        Dim copy As New classRadHoundStreamData
+        copy.csvParseRecord(packet.csvRecord().Split(","c), 0)
+        Assert.Equal(packet.csvRecord(), copy.csvRecord())
+    End Sub
+
 End Class
