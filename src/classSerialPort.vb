@@ -15,7 +15,11 @@ Public Class classSerialPort
         End Get
         Set(ByVal value As struct_comsettings)
             state_comsettings = value
+            ' An open port takes no new name, so it is closed for the change and opened again.
+            Dim wasOpen As Boolean = state_serialport.IsOpen
+            If wasOpen Then disconnect()
             updateSerialPortSettings()
+            If wasOpen Then connect()
         End Set
     End Property
 
@@ -120,7 +124,7 @@ Public Class classSerialPort
     Public Sub PortWrite(ByVal b As Byte)
         If state_serialport.IsOpen = True Then
             Try
-                state_serialport.Write(CStr(b))
+                state_serialport.Write(New Byte() {b}, 0, 1)
             Catch ex As Exception
             End Try
         End If
@@ -232,14 +236,14 @@ Public Class classSerialPort
             ReDim inbuffer(0 To tot + 10)
             sucessOpen = False
             Select Case e.EventType
-                Case IO.Ports.SerialData.Chars
+                ' An Eof event's bytes, the end-of-file byte among them, are read the same way.
+                Case IO.Ports.SerialData.Chars, IO.Ports.SerialData.Eof
                     ' read input buffer
                     ' then push bytes into input fifo
                     state_serialport.Read(inbuffer, 0, tot)
                     For i = 0 To (tot - 1)
                         state_fifo.LockPush(inbuffer(i))
                     Next
-                ' Eof events push nothing into the queue.
                 Case Else
                     Exit Sub
             End Select
