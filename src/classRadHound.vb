@@ -276,7 +276,6 @@ Public Class classRadHound
 
             ' Sized from the count read on entry; only the first n bytes are used.
             Dim bytebuf(n + 10) As Byte
-            Dim isr_doparse As Boolean = False
 
             If e.EventType = SerialData.Chars Then
 
@@ -299,10 +298,10 @@ Public Class classRadHound
                         Case 13
                             linebuilder.Append(vbCrLf)
 
-                            If state_stream_active Then
-                                ' Parsing waits until the whole chunk has been handled and runs at
-                                ' most once per chunk.
-                                isr_doparse = True
+                            ' Each line is parsed at its own CR, so a chunk that also holds
+                            ' the start of the next line keeps that start for the next line.
+                            If state_stream_active And state_stream_parseenabled Then
+                                comThreadParseStreamedLine()
                             End If
                         Case Else
                             state_stream_linebuffer += ChrW(asciimap(bytebuf(i)))
@@ -325,10 +324,6 @@ Public Class classRadHound
                     state_fifo.LockPush(bytebuf(i))
 
                 Next
-
-                If isr_doparse And state_stream_parseenabled Then
-                    comThreadParseStreamedLine()
-                End If
             End If
 
         Catch ex As Exception
