@@ -89,6 +89,7 @@ Public Class SpeechRecogniser
     Public Sub New(ByVal confidencelevel As Single)
         AddHandler rec.SpeechRecognized, AddressOf SpeechRecognisedHandler
         AddHandler rec.RecognizerUpdateReached, AddressOf ServiceRecogniser
+        AddHandler rec.AudioSignalProblemOccurred, AddressOf ServiceAudioProblem
         confidencelevelRequired = confidencelevel
         Try
             ' If there is no audio input device, this error is ignored, and the engine is left

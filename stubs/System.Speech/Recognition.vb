@@ -107,6 +107,7 @@ Namespace System.Speech.Recognition
 
         Public Event SpeechRecognized As EventHandler(Of SpeechRecognizedEventArgs)
         Public Event RecognizerUpdateReached As EventHandler(Of RecognizerUpdateReachedEventArgs)
+        Public Event AudioSignalProblemOccurred As EventHandler(Of AudioSignalProblemOccurredEventArgs)
 
         Public ReadOnly Property AudioState As AudioState
             Get
