@@ -33,7 +33,7 @@ Public Class LogEntry
 
     Public Overridable Function FileEntry() As String
         Dim localFileEntry As String
-        localFileEntry = """" & Location & """,""" & Name & """,""" & InAlarm.ToString & """,""" & Maxcps.ToString & """,""" & countTime.ToString & """,""" & AlarmThresholdcps.ToString & """,""" & Backgroundcps.ToString & """,""" & BackgroundTimeSecs.ToString & """,""" & Now & """"
+        localFileEntry = """" & Replace(Location, """", """""") & """,""" & Replace(Name, """", """""") & """,""" & InAlarm.ToString & """,""" & Maxcps.ToString & """,""" & countTime.ToString & """,""" & AlarmThresholdcps.ToString & """,""" & Backgroundcps.ToString & """,""" & BackgroundTimeSecs.ToString & """,""" & Now & """"
         If Void = True Then
             FileEntry = localFileEntry & ",""Void"""
         Else

@@ -27,7 +27,7 @@ Public Class LogEntryLHRH
         Dim localFileEntry As String
         ' The LH alarm and rate come before the RH pair, matching FileHeader. The trailing Void
         ' column is added only when the entry is void.
-        localFileEntry = """" & Location & """,""" & Name & """,""" & InAlarmLH.ToString & """,""" & MaxcpsLH.ToString & """,""" & InAlarmRH.ToString & """,""" & MaxcpsRH.ToString & """,""" & countTime.ToString & """,""" & AlarmThresholdcps.ToString & """,""" & Backgroundcps.ToString & """,""" & BackgroundTimeSecs.ToString & """,""" & Now & """"
+        localFileEntry = """" & Replace(Location, """", """""") & """,""" & Replace(Name, """", """""") & """,""" & InAlarmLH.ToString & """,""" & MaxcpsLH.ToString & """,""" & InAlarmRH.ToString & """,""" & MaxcpsRH.ToString & """,""" & countTime.ToString & """,""" & AlarmThresholdcps.ToString & """,""" & Backgroundcps.ToString & """,""" & BackgroundTimeSecs.ToString & """,""" & Now & """"
         If Void = True Then
             FileEntry = localFileEntry & ",""Void"""
         Else

@@ -20,7 +20,7 @@ Public Class LogEntryPPELHRH
     Public Overrides Function FileEntry() As String
         Dim localFileEntry As String
         ' The PPE pair is written first, followed by the LH and RH pairs, matching the header.
-        localFileEntry = """" & Location & """,""" & Name & """,""" & InAlarmPPE.ToString & """,""" & MaxcpsPPE.ToString & """,""" & InAlarmLH.ToString & """,""" & MaxcpsLH.ToString & """,""" & InAlarmRH.ToString & """,""" & MaxcpsRH.ToString & """,""" & countTime.ToString & """,""" & AlarmThresholdcps.ToString & """,""" & Backgroundcps.ToString & """,""" & BackgroundTimeSecs.ToString & """,""" & Now & """"
+        localFileEntry = """" & Replace(Location, """", """""") & """,""" & Replace(Name, """", """""") & """,""" & InAlarmPPE.ToString & """,""" & MaxcpsPPE.ToString & """,""" & InAlarmLH.ToString & """,""" & MaxcpsLH.ToString & """,""" & InAlarmRH.ToString & """,""" & MaxcpsRH.ToString & """,""" & countTime.ToString & """,""" & AlarmThresholdcps.ToString & """,""" & Backgroundcps.ToString & """,""" & BackgroundTimeSecs.ToString & """,""" & Now & """"
         If Void = True Then
             FileEntry = localFileEntry & ",""Void"""
         Else

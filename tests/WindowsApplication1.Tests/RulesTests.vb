@@ -31,9 +31,9 @@ Public Class RulesTests
 
     <Fact>
     Public Sub LogEntriesWriteTheirColumnsWithAVoidColumnOnlyWhenVoid()
-        Dim unitary As New LogEntry("Bay 2", "Ann", 2.5, 8, 30.4, True, 10.6, 60, Now, False)
+        Dim unitary As New LogEntry("Bay 2", "Ann ""A""", 2.5, 8, 30.4, True, 10.6, 60, Now, False)
         Assert.DoesNotContain("Void", unitary.FileHeader())
-        Assert.StartsWith("""Bay 2"",""Ann"",""True"",""2"",""8"",""30"",""11"",""60"",""", unitary.FileEntry())
+        Assert.StartsWith("""Bay 2"",""Ann """"A"""""",""True"",""2"",""8"",""30"",""11"",""60"",""", unitary.FileEntry())
         Assert.Equal(unitary.FileHeader().Split(","c).Length, unitary.FileEntry().Split(","c).Length)
 
         Dim voided As New LogEntry("Bay 2", "Ann", 3.5, 8, 30, False, 10, 60, Now, True)
