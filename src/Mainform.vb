@@ -591,7 +591,7 @@ Public Class Mainform
 
         Dim cps As Double
         Dim noOfValues As Integer
-        Dim reading As New Single
+        Dim reading As Single
 
         Dim showOK As Boolean = True
 
@@ -731,13 +731,11 @@ Public Class Mainform
 
         Dim commsArrived As Boolean
         Dim ctsOn As Boolean
-        Dim maxCommErrors As Integer
         Dim wrongcommVersion As Boolean = False
 
         'Streaming sequence
         'New packet therefore there will be new data
         commsArrived = state_radhound.state_packetarrived
-        maxCommErrors = CInt(My.Settings.MaxCommErrors)
 
 
         If commsArrived Then

@@ -677,11 +677,9 @@ Public Class classRadHound
 
         Public Sub ReportToConsole()
 
-            Dim est As Double
-
             If _end = 0 Then
                 ' Stops a running timer as a side effect.
-                est = Me.Done
+                Me.Done()
             End If
             Console.WriteLine(_desc & " ({0} seconds)", Me.ElapsedTime)
 

@@ -699,12 +699,12 @@ Public Class classRadHoundStreamData
         rh_opmode = CType(Byte.Parse(record(offset + FIELDINDEX_OPMODE)), enumRHOpMode)
         rh_dpage = CType(Byte.Parse(record(offset + FIELDINDEX_DPAGE)), enumRHDisplayPage)
         rh_dmode = CType(Byte.Parse(record(offset + FIELDINDEX_DMODE)), enumRHDisplayMode)
-        rh_counter = CType(Byte.Parse(record(offset + FIELDINDEX_COUNTER)), Byte)
-        rh_flags_general = CType(Byte.Parse(record(offset + FIELDINDEX_FLAGS_GENERAL)), Byte)
-        rh_flags_fault = CType(Byte.Parse(record(offset + FIELDINDEX_FLAGS_FAULT)), Byte)
-        rh_flags_overrange = CType(Byte.Parse(record(offset + FIELDINDEX_FLAGS_OVERRANGE)), Byte)
-        rh_flags_sound = CType(Byte.Parse(record(offset + FIELDINDEX_FLAGS_SOUND)), Byte)
-        rh_flags_alarm = CType(Byte.Parse(record(offset + FIELDINDEX_FLAGS_ALARM)), Byte)
+        rh_counter = Byte.Parse(record(offset + FIELDINDEX_COUNTER))
+        rh_flags_general = Byte.Parse(record(offset + FIELDINDEX_FLAGS_GENERAL))
+        rh_flags_fault = Byte.Parse(record(offset + FIELDINDEX_FLAGS_FAULT))
+        rh_flags_overrange = Byte.Parse(record(offset + FIELDINDEX_FLAGS_OVERRANGE))
+        rh_flags_sound = Byte.Parse(record(offset + FIELDINDEX_FLAGS_SOUND))
+        rh_flags_alarm = Byte.Parse(record(offset + FIELDINDEX_FLAGS_ALARM))
 
         ' Each buffer is a block of five columns starting at FIELDINDEX_GC_NEW, and index * 5
         ' selects it. For example, the battery mean (index 3) lands at 19 + 15 = 34 =
@@ -712,8 +712,8 @@ Public Class classRadHoundStreamData
         For index As Integer = 0 To RINGBUFFER_COUNT - 1
             rh_buffers(index).value_new = Single.Parse(record(offset + FIELDINDEX_GC_NEW + index * 5))
             rh_buffers(index).value_mean = Single.Parse(record(offset + FIELDINDEX_GC_MEAN + index * 5))
-            rh_buffers(index).ring_n = CType(Byte.Parse(record(offset + FIELDINDEX_GC_RINGN + index * 5)), Byte)
-            rh_buffers(index).ring_max = CType(Byte.Parse(record(offset + FIELDINDEX_GC_RINGM + index * 5)), Byte)
+            rh_buffers(index).ring_n = Byte.Parse(record(offset + FIELDINDEX_GC_RINGN + index * 5))
+            rh_buffers(index).ring_max = Byte.Parse(record(offset + FIELDINDEX_GC_RINGM + index * 5))
             ' Units are stored as their byte value, and CType accepts any byte, named or not.
             rh_buffers(index).value_units = CType(Byte.Parse(record(offset + FIELDINDEX_GC_UNITS + index * 5)), enumRHUnits)
         Next
@@ -888,9 +888,7 @@ Public Class classRadHoundStreamData
     ''' so the fraction stays below 0.256.
     ''' </summary>
     Public Function versionDouble() As Double
-        Dim answer As Double
-        answer = version_major + (version_build / 1000.0)
-        Return answer
+        Return version_major + (version_build / 1000.0)
     End Function
 #Region " FRAGMENT GRAB "
     ''' <summary>
@@ -898,8 +896,7 @@ Public Class classRadHoundStreamData
     ''' when the text is too short, and offset then stays unchanged.
     ''' </summary>
     Private Function strGrabChunk(ByVal s As String, ByRef offset As Integer, ByVal length As Integer) As String
-        Dim answer As String = ""
-        answer = s.Substring(offset, length)
+        Dim answer As String = s.Substring(offset, length)
         offset += length
         Return answer
     End Function
@@ -908,41 +905,25 @@ Public Class classRadHoundStreamData
     ''' and no sign.
     ''' </summary>
     Private Function strGrabHexUInt04(ByVal s As String, ByRef offset As Integer) As Byte
-        Dim value_text As String
-        Dim value_number As Byte
-        value_text = strGrabChunk(s, offset, 1)
-        value_number = Byte.Parse(value_text, Globalization.NumberStyles.AllowHexSpecifier, Globalization.CultureInfo.CurrentCulture)
-        Return value_number
+        Return Byte.Parse(strGrabChunk(s, offset, 1), Globalization.NumberStyles.AllowHexSpecifier, Globalization.CultureInfo.CurrentCulture)
     End Function
     ''' <summary>
     ''' Two hex characters, 0 to 255.
     ''' </summary>
     Private Function strGrabHexUInt08(ByVal s As String, ByRef offset As Integer) As Byte
-        Dim value_text As String
-        Dim value_number As Byte
-        value_text = strGrabChunk(s, offset, 2)
-        value_number = Byte.Parse(value_text, Globalization.NumberStyles.AllowHexSpecifier, Globalization.CultureInfo.CurrentCulture)
-        Return value_number
+        Return Byte.Parse(strGrabChunk(s, offset, 2), Globalization.NumberStyles.AllowHexSpecifier, Globalization.CultureInfo.CurrentCulture)
     End Function
     ''' <summary>
     ''' Four hex characters, 0 to 65535.
     ''' </summary>
     Private Function strGrabHexUInt16(ByVal s As String, ByRef offset As Integer) As UInt16
-        Dim value_text As String
-        Dim value_number As UInt16
-        value_text = strGrabChunk(s, offset, 4)
-        value_number = UInt16.Parse(value_text, Globalization.NumberStyles.AllowHexSpecifier, Globalization.CultureInfo.CurrentCulture)
-        Return value_number
+        Return UInt16.Parse(strGrabChunk(s, offset, 4), Globalization.NumberStyles.AllowHexSpecifier, Globalization.CultureInfo.CurrentCulture)
     End Function
     ''' <summary>
     ''' Eight hex characters.
     ''' </summary>
     Private Function strGrabHexUInt32(ByVal s As String, ByRef offset As Integer) As UInt32
-        Dim value_text As String
-        Dim value_number As UInt32
-        value_text = strGrabChunk(s, offset, 8)
-        value_number = UInt32.Parse(value_text, Globalization.NumberStyles.AllowHexSpecifier, Globalization.CultureInfo.CurrentCulture)
-        Return value_number
+        Return UInt32.Parse(strGrabChunk(s, offset, 8), Globalization.NumberStyles.AllowHexSpecifier, Globalization.CultureInfo.CurrentCulture)
     End Function
     ''' <summary>
     ''' Reads 8 hex characters, most significant byte first, and reverses them into barray so that
@@ -952,7 +933,6 @@ Public Class classRadHoundStreamData
     Private Function strGrabIEEESingle(ByVal s As String, ByRef offset As Integer) As Single
         Dim barray(4) As Byte
         Dim hex_result As String
-        Dim value_number As Single
         hex_result = strGrabChunk(s, offset, 8)
         'fix endianness
         barray(3) = Byte.Parse(hex_result.Substring(0, 2), Globalization.NumberStyles.AllowHexSpecifier)
@@ -960,8 +940,7 @@ Public Class classRadHoundStreamData
         barray(1) = Byte.Parse(hex_result.Substring(4, 2), Globalization.NumberStyles.AllowHexSpecifier)
         barray(0) = Byte.Parse(hex_result.Substring(6, 2), Globalization.NumberStyles.AllowHexSpecifier)
         'get value
-        value_number = BitConverter.ToSingle(barray, 0)
-        Return value_number
+        Return BitConverter.ToSingle(barray, 0)
     End Function
 #End Region
     ''' <summary>

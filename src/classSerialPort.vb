@@ -228,13 +228,11 @@ Public Class classSerialPort
         Dim inbuffer() As Byte
         Dim i As Integer
         Dim tot As Integer
-        Dim sucessOpen As Boolean
         Try
             ' BytesToRead is read once. Only that many bytes are read and pushed, and any later
             ' arrivals wait for the next event.
             tot = state_serialport.BytesToRead
             ReDim inbuffer(0 To tot + 10)
-            sucessOpen = False
             Select Case e.EventType
                 ' An Eof event's bytes, the end-of-file byte among them, are read the same way.
                 Case IO.Ports.SerialData.Chars, IO.Ports.SerialData.Eof

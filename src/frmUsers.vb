@@ -25,8 +25,6 @@ Public Class frmUsers
 
     Private Sub frmUsers_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
-        Dim gnu = dgvUsersEdit.IsCurrentCellInEditMode
-        Dim razz = Me.DialogResult
         ' Unless the dialog closes with OK, the typed text is cancelled before the edit ends, so
         ' it is dropped instead of being committed as a row.
         If dgvUsersEdit.IsCurrentCellInEditMode Then

@@ -65,9 +65,7 @@ Module moduleMathBox
     ''' CInt rounds half to even, e.g. 7 at 50% gives 4 but 5 at 50% gives 2.
     ''' </summary>
     Public Function MathBoxIntPercentOf(ByVal value As Integer, ByVal pc As Double) As Integer
-        Dim v As Double
-        v = value * (pc / 100#)
-        Return CInt(v)
+        Return CInt(value * (pc / 100#))
     End Function
     ''' <summary>
     ''' Linear map of value from vMin..vMax onto oMin..oMax, clamped at both ends. E.g. 25 in 0..100
@@ -185,9 +183,7 @@ Module moduleMathBox
     End Function
 
     Public Function MathBoxDoublePercentOf(ByVal value As Double, ByVal pc As Double) As Double
-        Dim v As Double
-        v = value * (pc / 100#)
-        Return v
+        Return value * (pc / 100#)
     End Function
     '----- 16-bit CRC -----
     Public Function MathBoxCRC16Char(ByVal crc16 As UInt16, ByVal c As Char) As UInt16

@@ -233,7 +233,7 @@ Module moduleStringBox
         Try
             value = Byte.Parse(source.Substring(startindex, 2), System.Globalization.NumberStyles.AllowHexSpecifier)
         Catch ex As Exception
-            value = CType(0, Byte)
+            value = 0
             retval = False
         End Try
 
