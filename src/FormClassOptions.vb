@@ -138,7 +138,7 @@ Public Class FormClassOptions
         Call treeUpdate()
     End Sub
 
-    Private Sub _ControlSelectFolderSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbLogFileBrowse.Click
+    Private Sub pbLogFileBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbLogFileBrowse.Click
 
         Dim ReturnValue As DialogResult
         FolderBrowserDialog.Description = "Select the folder where the log file is or will be stored"
@@ -151,7 +151,7 @@ Public Class FormClassOptions
 
     End Sub ' Select folder
 
-    Private Sub _ControlSelectFolderLibs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbUsersFileBrowse.Click
+    Private Sub pbUsersFileBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbUsersFileBrowse.Click
 
         Dim ReturnValue As DialogResult
         FolderBrowserDialog.Description = "Select the folder where the file of users is or will be stored"

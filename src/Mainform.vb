@@ -30,9 +30,9 @@ Public Class Mainform
     End Enum
 
     Public Enum ecommsState As Byte
-        A
-        B
-        C
+        Wait
+        ClosePort
+        ReopenPort
     End Enum
 
     Public Enum eReportStatus As Byte
@@ -102,7 +102,7 @@ Public Class Mainform
 
     Private previousMissingPacketCount As Integer = 0
 
-    Private commsState As ecommsState = ecommsState.A
+    Private commsState As ecommsState = ecommsState.Wait
     Private ports() As String
     Private portIndex As Integer = -1
 
@@ -370,7 +370,7 @@ Public Class Mainform
         UpdateInstrumentValuesDisplay()
         flag_started = True
         If SelectedUser IsNot Nothing Then
-            lblUserName.Text = "User: " & SelectedUser.userName
+            lblUserName.Text = "User: " & SelectedUser.UserName
             lblResultUser.Text = lblUserName.Text
         End If
     End Sub
@@ -559,11 +559,11 @@ Public Class Mainform
 
             Case eHandhoundState.Log
                 If My.Settings.CountSequence = eCountSequence.PPELHRH Then
-                    log = New LogEntryPPELHRH(My.Settings.Location, SelectedUser.userName, MaxCountLH, MaxCountRH, MaxCountPPE, Countslist.Count, AlarmLevel, HighAlarmLH, HighAlarmRH, HighAlarmPPE, BackgroundCPS, BackgroundNumberOfValues, Now, voidLast)
+                    log = New LogEntryPPELHRH(My.Settings.Location, SelectedUser.UserName, MaxCountLH, MaxCountRH, MaxCountPPE, Countslist.Count, AlarmLevel, HighAlarmLH, HighAlarmRH, HighAlarmPPE, BackgroundCPS, BackgroundNumberOfValues, Now, voidLast)
                 ElseIf My.Settings.CountSequence = eCountSequence.LHRH Then
-                    log = New LogEntryLHRH(My.Settings.Location, SelectedUser.userName, MaxCountLH, MaxCountRH, Countslist.Count, AlarmLevel, HighAlarmLH, HighAlarmRH, BackgroundCPS, BackgroundNumberOfValues, Now, voidLast)
+                    log = New LogEntryLHRH(My.Settings.Location, SelectedUser.UserName, MaxCountLH, MaxCountRH, Countslist.Count, AlarmLevel, HighAlarmLH, HighAlarmRH, BackgroundCPS, BackgroundNumberOfValues, Now, voidLast)
                 Else
-                    log = New LogEntry(My.Settings.Location, SelectedUser.userName, MaxCountUnitary, Countslist.Count, AlarmLevel, HighAlarmUnitary, BackgroundCPS, BackgroundNumberOfValues, Now, voidLast)
+                    log = New LogEntry(My.Settings.Location, SelectedUser.UserName, MaxCountUnitary, Countslist.Count, AlarmLevel, HighAlarmUnitary, BackgroundCPS, BackgroundNumberOfValues, Now, voidLast)
                 End If
 
                 ' Location "Bay 2" gives "<LogFileLocation>\Bay 2 Log.csv", one log file per
@@ -683,30 +683,30 @@ Public Class Mainform
 
     Private Sub TryEstablishComms()
         ' CommsCheck calls this only when the missing count has just risen, so each further second
-        ' of silence advances one step. A count of 0 or 1 marks a new outage, which restarts at A
+        ' of silence advances one step. A count of 0 or 1 marks a new outage, which restarts at Wait
         ' and rescans the port list from its end.
         If missingPacketCount <= 1 Then
-            commsState = ecommsState.A
+            commsState = ecommsState.Wait
             portIndex = -1
         End If
 
-        ' Each step takes one second. A waits, B closes the port, and C moves to the next port
-        ' (when FindComPort is set) and reopens. With FindComPort set, each candidate port gets
-        ' about three seconds before the next one is tried.
+        ' Each step takes one second. Wait waits, ClosePort closes the port, and ReopenPort moves
+        ' to the next port (when FindComPort is set) and reopens. With FindComPort set, each
+        ' candidate port gets about three seconds before the next one is tried.
         Select Case commsState
-            Case ecommsState.A
-                commsState = ecommsState.B
+            Case ecommsState.Wait
+                commsState = ecommsState.ClosePort
 
-            Case ecommsState.B
-                commsState = ecommsState.C
+            Case ecommsState.ClosePort
+                commsState = ecommsState.ReopenPort
                 state_radhound.ClosePort()
 
-            Case ecommsState.C
+            Case ecommsState.ReopenPort
                 If My.Settings.FindComPort Then
                     SetNextPort()
                 End If
                 state_radhound.PortChange(My.Settings.ComPort)
-                commsState = ecommsState.A
+                commsState = ecommsState.Wait
 
         End Select
     End Sub

@@ -9,13 +9,13 @@ Module UsersModule
         End Sub
         Public Sub New(verbalTag As String, name As String)
             Me.VerbalTag = verbalTag
-            Me.userName = name
+            Me.UserName = name
         End Sub
     End Class
 
     Public usersList As New List(Of User)
     Public searchSpeechTag As String
-    Public sortNameDescending As Boolean = True
+    Public sortNameAscending As Boolean = True
 
     ''' <summary>
     ''' Predicate for List.Find: searchSpeechTag must be set before the search, as it is the value
@@ -32,10 +32,10 @@ Module UsersModule
     ''' Comparison for List.Sort. True orders names from low to high; False reverses that.
     ''' </summary>
     Public Function sortUsers(x As User, y As User) As Integer
-        If sortNameDescending = True Then
-            Return x.userName.CompareTo(y.userName)
+        If sortNameAscending = True Then
+            Return x.UserName.CompareTo(y.UserName)
         Else
-            Return y.userName.CompareTo(x.userName)
+            Return y.UserName.CompareTo(x.UserName)
         End If
     End Function
 End Module

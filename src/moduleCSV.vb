@@ -71,25 +71,25 @@ Module moduleCSV
             Using writer As StreamWriter = New StreamWriter(csvNameWithExt)
 
                 'header
-                Dim templogentry2 As New UsersModule.User
-                Dim templogproperties As PropertyInfo() = templogentry2.GetType().GetProperties()
+                Dim templateUser As New UsersModule.User
+                Dim userProperties As PropertyInfo() = templateUser.GetType().GetProperties()
                 Dim p As Int16
                 ' The header holds the quoted property names, for example "VerbalTag","UserName".
-                For p = 1 To templogproperties.Count
-                    writer.Write(Chr(34) & templogproperties(p - 1).Name & Chr(34))
-                    If p <> templogproperties.Count Then writer.Write(",")
+                For p = 1 To userProperties.Count
+                    writer.Write(Chr(34) & userProperties(p - 1).Name & Chr(34))
+                    If p <> userProperties.Count Then writer.Write(",")
                 Next
                 writer.Write(vbCrLf)
 
                 Dim f As String
                 For Each dbitem As UsersModule.User In list
-                    For p = 1 To templogproperties.Count
+                    For p = 1 To userProperties.Count
                         ' Commas become spaces, so "Smith, J" is saved as "Smith  J", and a quote is
                         ' doubled, as the reader expects inside quotes. A value of Nothing is written
                         ' as "".
-                        f = Convert.ToString(dbitem.GetType().GetProperty(templogproperties(p - 1).Name).GetValue(dbitem, Nothing)).Replace(",", " ").Replace(Chr(34), Chr(34) & Chr(34))
+                        f = Convert.ToString(dbitem.GetType().GetProperty(userProperties(p - 1).Name).GetValue(dbitem, Nothing)).Replace(",", " ").Replace(Chr(34), Chr(34) & Chr(34))
                         writer.Write(Chr(34) & f & Chr(34))
-                        If p <> templogproperties.Count Then writer.Write(",")
+                        If p <> userProperties.Count Then writer.Write(",")
                     Next
                     writer.Write(vbCrLf)
                 Next

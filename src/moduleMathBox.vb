@@ -72,10 +72,10 @@ Module moduleMathBox
     ''' onto 0..1000 gives 250.
     ''' </summary>
     Public Function MathBoxIntRatio(ByVal value As Integer, ByVal vMin As Integer, ByVal vMax As Integer, ByVal oMin As Integer, ByVal oMax As Integer) As Integer
-        Dim i16 As Integer
-        Dim ii16 As Integer
-        Dim dd4 As Double
-        Dim dd16 As Integer
+        Dim outputRange As Integer
+        Dim inputRange As Integer
+        Dim fraction As Double
+        Dim valueOffset As Integer
 
         ' This function returns an input signal value after being transformed from a range of 'value minimum' to 'value maximum' to a range of 'output minimum' to 'output maximum'
 
@@ -84,15 +84,15 @@ Module moduleMathBox
 
         ' Both early returns mean vMax - vMin is always positive here, so the division cannot be
         ' by zero.
-        i16 = oMax - oMin
-        ii16 = vMax - vMin
-        dd16 = value - vMin
+        outputRange = oMax - oMin
+        inputRange = vMax - vMin
+        valueOffset = value - vMin
         ' The / operator yields a Double even for integer operands, so the fraction is not
         ' truncated.
-        dd4 = dd16 / ii16
+        fraction = valueOffset / inputRange
 
         ' CInt rounds the final value half to even.
-        Return CInt(oMin + (i16 * dd4))
+        Return CInt(oMin + (outputRange * fraction))
 
     End Function
 
@@ -121,65 +121,65 @@ Module moduleMathBox
     ''' keep vMax - vMin positive below.
     ''' </summary>
     Public Function MathBoxDoubleRatio(ByVal value As Double, ByVal vMin As Double, ByVal vMax As Double, ByVal oMin As Integer, ByVal oMax As Integer) As Double
-        Dim i16 As Integer
-        Dim ii16 As Double
-        Dim dd4 As Double
-        Dim dd16 As Double
+        Dim outputRange As Integer
+        Dim inputRange As Double
+        Dim fraction As Double
+        Dim valueOffset As Double
 
         ' This function returns an input signal value after being transformed from a range of 'value minimum' to 'value maximum' to a range of 'output minimum' to 'output maximum'
 
         If value >= vMax Then Return oMax
         If value <= vMin Then Return oMin
 
-        i16 = oMax - oMin
-        ii16 = vMax - vMin
-        dd16 = value - vMin
-        dd4 = dd16 / ii16
+        outputRange = oMax - oMin
+        inputRange = vMax - vMin
+        valueOffset = value - vMin
+        fraction = valueOffset / inputRange
 
-        Return ((i16 * dd4) + oMin)
+        Return ((outputRange * fraction) + oMin)
     End Function
     ''' <summary>
     ''' Same clamped linear map, all Doubles. E.g. 0.5 in 0..2 onto 10..20 gives 12.5.
     ''' </summary>
     Public Function MathBoxDoubleDoubleRatio(ByVal value As Double, ByVal vMin As Double, ByVal vMax As Double, ByVal oMin As Double, ByVal oMax As Double) As Double
-        Dim i16 As Double
-        Dim ii16 As Double
-        Dim dd4 As Double
-        Dim dd16 As Double
+        Dim outputRange As Double
+        Dim inputRange As Double
+        Dim fraction As Double
+        Dim valueOffset As Double
 
         ' This function returns an input signal value after being transformed from a range of 'value minimum' to 'value maximum' to a range of 'output minimum' to 'output maximum'
 
         If value >= vMax Then Return oMax
         If value <= vMin Then Return oMin
 
-        i16 = oMax - oMin
-        ii16 = vMax - vMin
-        dd16 = value - vMin
-        dd4 = dd16 / ii16
+        outputRange = oMax - oMin
+        inputRange = vMax - vMin
+        valueOffset = value - vMin
+        fraction = valueOffset / inputRange
 
-        Return ((i16 * dd4) + oMin)
+        Return ((outputRange * fraction) + oMin)
     End Function
     ''' <summary>
     ''' Long input mapped onto a Double range. The / below gives a Double, so 3 in 0..4 onto 0..1
     ''' gives 0.75, not 0.
     ''' </summary>
     Public Function MathBoxLongDoubleRatio(ByVal value As Long, ByVal vMin As Long, ByVal vMax As Long, ByVal oMin As Double, ByVal oMax As Double) As Double
-        Dim i16 As Double
-        Dim ii16 As Long
-        Dim dd4 As Double
-        Dim dd16 As Long
+        Dim outputRange As Double
+        Dim inputRange As Long
+        Dim fraction As Double
+        Dim valueOffset As Long
 
         ' This function returns an input signal value after being transformed from a range of 'value minimum' to 'value maximum' to a range of 'output minimum' to 'output maximum'
 
         If value >= vMax Then Return oMax
         If value <= vMin Then Return oMin
 
-        i16 = oMax - oMin
-        ii16 = vMax - vMin
-        dd16 = value - vMin
-        dd4 = dd16 / ii16
+        outputRange = oMax - oMin
+        inputRange = vMax - vMin
+        valueOffset = value - vMin
+        fraction = valueOffset / inputRange
 
-        Return ((i16 * dd4) + oMin)
+        Return ((outputRange * fraction) + oMin)
     End Function
 
     Public Function MathBoxDoublePercentOf(ByVal value As Double, ByVal pc As Double) As Double
