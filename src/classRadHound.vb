@@ -362,7 +362,6 @@ Public Class classRadHound
             ' without sleeping. With bytesexpected at 0 it never runs, and the result is Success
             ' straight away.
             Dim t0 As DateTime = DateTime.Now
-            Dim t1 As DateTime = DateTime.Now
 
             'if exceeds timeout then stop whetehr complete array or nor
             While Not timedout And state_commanddef.state_bytesreceived < state_commanddef.state_bytesexpected

@@ -952,7 +952,6 @@ Public Class classRadHoundStreamData
         Dim s_crc As String = ""
         Dim calc_crc As UInt16 = 0
         Dim offset As Integer = 0
-        Dim tmp_length_override As Boolean = False
         Try
             Reset()
             offset = 0
@@ -964,7 +963,6 @@ Public Class classRadHoundStreamData
                     ' and 2 for the battery profile. packet_length counts hex characters here, not
                     ' bytes.
                     packet_length = 155
-                    tmp_length_override = True
             End Select
             ' read packet CRC; skip checksum field
             offset = packet_length + 2

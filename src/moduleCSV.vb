@@ -17,14 +17,12 @@ Module moduleCSV
                 reader.TextFieldType = FieldType.Delimited
                 reader.SetDelimiters(",")
                 Dim currentrecord() As String
-                Dim fieldcount As Integer = 0
                 ' The first line is the header that WriteCSVFromUsersList writes.
                 If Not reader.EndOfData Then reader.ReadLine() 'skip header
                 Try
                     While Not reader.EndOfData
                         currentrecord = reader.ReadFields()
                         'All the items in currentrecord() are strings.
-                        fieldcount = currentrecord.Count
                         ' Only the first two fields are used, in User constructor order; a record
                         ' with fewer than two fields clears the whole list.
                         list.Add(New UsersModule.User(currentrecord(0), currentrecord(1)))
