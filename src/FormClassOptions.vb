@@ -77,11 +77,11 @@ Public Class FormClassOptions
         neRollingBackgroundAveragingSeconds.Value = My.Settings.RollingBackgroundAverageTime
         neRollingBackgroundAverageDelaySeconds.Value = My.Settings.RollingBackgroundDelay
 
-        ' 1 = left and right hand, 2 = PPE then both hands, any other value selects single
-        ' session. The OK handler saves single session as 0.
-        If My.Settings.CountSequence = 1 Then
+        ' Any value other than LHRH or PPELHRH selects single session, which the OK handler saves
+        ' as Unitary.
+        If My.Settings.CountSequence = Mainform.eCountSequence.LHRH Then
             rbLeftHandAndRightHand.Checked = True
-        ElseIf My.Settings.CountSequence = 2 Then
+        ElseIf My.Settings.CountSequence = Mainform.eCountSequence.PPELHRH Then
             rbPpeAndLeftAndRightHand.Checked = True
         Else
             rbUnitaryCountSession.Checked = True
@@ -216,11 +216,11 @@ Public Class FormClassOptions
         My.Settings.UseCpsAboveBackgroundAlarm = rbUseCps.Checked
 
         If (rbPpeAndLeftAndRightHand.Checked) Then
-            My.Settings.CountSequence = 2
+            My.Settings.CountSequence = Mainform.eCountSequence.PPELHRH
         ElseIf (rbLeftHandAndRightHand.Checked) Then
-            My.Settings.CountSequence = 1
+            My.Settings.CountSequence = Mainform.eCountSequence.LHRH
         Else
-            My.Settings.CountSequence = 0
+            My.Settings.CountSequence = Mainform.eCountSequence.Unitary
         End If
 
         My.Settings.Save()

@@ -130,13 +130,11 @@ Public Class Mainform
     Public Const LogFileName As String = "Log.csv"
 
     Private Sub UpdateFlagsFromLatchedPacket()
-        ' Fault register masks are 1 for NVR, 2 for high voltage and 4 for low battery; General
-        ' mask 8 is deadtime correction.
         overrange = state_latchedpacket.isStatusBitSet(classRadHoundStreamData.enumRadHoundRegister.Flags_Overrange, &HFF)
-        nvrFail = state_latchedpacket.isStatusBitSet(classRadHoundStreamData.enumRadHoundRegister.Flags_Fault, 1)
-        hvFail = state_latchedpacket.isStatusBitSet(classRadHoundStreamData.enumRadHoundRegister.Flags_Fault, 2)
-        deadtimeCorrected = state_latchedpacket.isStatusBitSet(classRadHoundStreamData.enumRadHoundRegister.Flags_General, 8)
-        batLow = state_latchedpacket.isStatusBitSet(classRadHoundStreamData.enumRadHoundRegister.Flags_Fault, 4)
+        nvrFail = state_latchedpacket.isStatusBitSet(classRadHoundStreamData.enumRadHoundRegister.Flags_Fault, classRadHoundStreamData.MASK_FAULT_NVRFAIL)
+        hvFail = state_latchedpacket.isStatusBitSet(classRadHoundStreamData.enumRadHoundRegister.Flags_Fault, classRadHoundStreamData.MASK_FAULT_HVFAIL)
+        deadtimeCorrected = state_latchedpacket.isStatusBitSet(classRadHoundStreamData.enumRadHoundRegister.Flags_General, classRadHoundStreamData.MASK_GENERAL_USEDEADTIME)
+        batLow = state_latchedpacket.isStatusBitSet(classRadHoundStreamData.enumRadHoundRegister.Flags_Fault, classRadHoundStreamData.MASK_FAULT_BATFAIL)
     End Sub
 
 
@@ -1150,7 +1148,7 @@ Public Class Mainform
     Private Sub Mainform_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         'pressing escape cancels the menu on the current mode changes it to the cancel current monitoring action
         If MenuStrip1.Visible = True Then
-            If e.KeyChar = ChrW(27) Then
+            If e.KeyChar = ChrW(Keys.Escape) Then
                 HideMenu()
             End If
         Else

@@ -91,8 +91,8 @@ Public Class NumericEdit
     End Sub
 
     Private Sub txbValue_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txbValue.KeyPress
-        ' Chr(8) is backspace. No minus sign is accepted, so negative values cannot be typed.
-        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Chr(8) Or e.KeyChar = ".") Then
+        ' No minus sign is accepted, so negative values cannot be typed.
+        If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = ControlChars.Back Or e.KeyChar = ".") Then
             e.Handled = True
         End If
     End Sub

@@ -103,7 +103,7 @@ Public Class classRadHound
         state_stream_data.Reset()
         state_stream_linebuffer = ""
         state_comstats.ResetStats()
-        state_commanddef.ResetAttempts(5)
+        state_commanddef.ResetAttempts(COM_MAXATTEMPTS)
         ClosePort()
     End Sub
 
@@ -408,13 +408,13 @@ Public Class classRadHound
 
         End Try
 
-        ' Success restores the attempt budget to 5; any other result uses one attempt.
+        ' Success restores the attempt budget to COM_MAXATTEMPTS; any other result uses one attempt.
         If state_commanddef.LastResult <> classCommandDefinition.enumCommandResult.Success Then
             state_comstats.command_fail += 1
 
             state_commanddef.AttemptFailureEvent()
         Else
-            state_commanddef.ResetAttempts(5)
+            state_commanddef.ResetAttempts(COM_MAXATTEMPTS)
             state_comstats.command_pass += 1
         End If
 
@@ -488,7 +488,7 @@ Public Class classRadHound
     End Function
 
     Public Sub commandPulse()
-        PortWrite(Chr(13))
+        PortWrite(ControlChars.Cr)
     End Sub
 
     Public Function commandStartStream(ByVal wait As Boolean) As Boolean

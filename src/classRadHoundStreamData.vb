@@ -120,9 +120,7 @@ Public Class classRadHoundStreamData
     Private Const FIELDDESC_BAT_PROFILE As String = "BAT_Profile"
 
     ''' <summary>
-    ''' The number prefix makes the property categories sort in this order. The attributes below
-    ''' repeat these strings as literals, so they must match character for character to share a
-    ''' group.
+    ''' The number prefix makes the property categories sort in this order.
     ''' </summary>
     Private Const PROPERTYGROUP_PACKET As String = "01 Packet"
     Private Const PROPERTYGROUP_RADHOUND As String = "02 Radhound"
@@ -206,67 +204,67 @@ Public Class classRadHoundStreamData
 #End Region
 
 #Region " PACKET ELEMENTS "
-    <CategoryAttribute("01 Packet"), Description(FIELDDESC_DATESTAMP)> ReadOnly Property DateStamp() As String
+    <CategoryAttribute(PROPERTYGROUP_PACKET), Description(FIELDDESC_DATESTAMP)> ReadOnly Property DateStamp() As String
         Get
             Return packet_datestamp.ToString
         End Get
     End Property
-    <CategoryAttribute("01 Packet"), Description(FIELDDESC_CRC16)> ReadOnly Property ChecksumPacket() As String
+    <CategoryAttribute(PROPERTYGROUP_PACKET), Description(FIELDDESC_CRC16)> ReadOnly Property ChecksumPacket() As String
         Get
             ' Four lowercase hex digits, for example 0x00af.
             Return "0x" & packet_crc16.ToString("x4")
         End Get
     End Property
-    <CategoryAttribute("01 Packet"), Description(FIELDDESC_LENGTH)> ReadOnly Property PacketLength() As Byte
+    <CategoryAttribute(PROPERTYGROUP_PACKET), Description(FIELDDESC_LENGTH)> ReadOnly Property PacketLength() As Byte
         Get
             Return packet_length
         End Get
     End Property
-    <CategoryAttribute("01 Packet"), Description("Raw Data")> ReadOnly Property RawData() As String
+    <CategoryAttribute(PROPERTYGROUP_PACKET), Description("Raw Data")> ReadOnly Property RawData() As String
         Get
             Return packet_raw
         End Get
     End Property
-    <CategoryAttribute("01 Packet"), Description(FIELDDESC_PARSERESULT)> ReadOnly Property ParseResult() As enumPacketParseResult
+    <CategoryAttribute(PROPERTYGROUP_PACKET), Description(FIELDDESC_PARSERESULT)> ReadOnly Property ParseResult() As enumPacketParseResult
         Get
             Return packet_parseresult
         End Get
     End Property
-    <CategoryAttribute("02 Radhound"), Description("firmware version")> ReadOnly Property FirmwareVersion() As String
+    <CategoryAttribute(PROPERTYGROUP_RADHOUND), Description("firmware version")> ReadOnly Property FirmwareVersion() As String
         Get
             Return versionString()
         End Get
     End Property
 #End Region
 #Region " RADHOUND DATA ELEMENTS "
-    <CategoryAttribute("02 Radhound"), Description(FIELDDESC_UID)> ReadOnly Property UID() As Integer
+    <CategoryAttribute(PROPERTYGROUP_RADHOUND), Description(FIELDDESC_UID)> ReadOnly Property UID() As Integer
         Get
             Return rh_uid
         End Get
     End Property
 
-    <CategoryAttribute("02 Radhound"), Description(FIELDDESC_OPMODE)> ReadOnly Property OpMode() As enumRHOpMode
+    <CategoryAttribute(PROPERTYGROUP_RADHOUND), Description(FIELDDESC_OPMODE)> ReadOnly Property OpMode() As enumRHOpMode
         Get
             Return rh_opmode
         End Get
     End Property
-    <CategoryAttribute("02 Radhound"), Description(FIELDDESC_DPAGE)> ReadOnly Property DisplayPage() As enumRHDisplayPage
+    <CategoryAttribute(PROPERTYGROUP_RADHOUND), Description(FIELDDESC_DPAGE)> ReadOnly Property DisplayPage() As enumRHDisplayPage
         Get
             Return rh_dpage
         End Get
     End Property
-    <CategoryAttribute("02 Radhound"), Description(FIELDDESC_DMODE)> ReadOnly Property DisplayMode() As enumRHDisplayMode
+    <CategoryAttribute(PROPERTYGROUP_RADHOUND), Description(FIELDDESC_DMODE)> ReadOnly Property DisplayMode() As enumRHDisplayMode
         Get
             Return rh_dmode
         End Get
     End Property
-    <CategoryAttribute("02 Radhound"), Description(FIELDDESC_COUNTER)> ReadOnly Property EventCounter() As Integer
+    <CategoryAttribute(PROPERTYGROUP_RADHOUND), Description(FIELDDESC_COUNTER)> ReadOnly Property EventCounter() As Integer
         Get
             Return rh_counter
         End Get
     End Property
 
-    <CategoryAttribute("02 Radhound"), Description(FIELDDESC_CFGCRC)> ReadOnly Property ChecksumConfig() As String
+    <CategoryAttribute(PROPERTYGROUP_RADHOUND), Description(FIELDDESC_CFGCRC)> ReadOnly Property ChecksumConfig() As String
         Get
             Return "0x" & rh_cfg_crc16.ToString("x4")
         End Get
@@ -274,27 +272,27 @@ Public Class classRadHoundStreamData
 #End Region
     ' REGISTER DATA
 #Region " REGISTER DATA "
-    <CategoryAttribute("03 Flags"), Description(FIELDDESC_FLAGS_GENERAL)> ReadOnly Property FlagsGeneral() As String
+    <CategoryAttribute(PROPERTYGROUP_REGISTERS), Description(FIELDDESC_FLAGS_GENERAL)> ReadOnly Property FlagsGeneral() As String
         Get
             Return moduleStringBox.StringBoxBinaryByte(rh_flags_general, moduleStringBox.enumStringBoxBinaryFormat.WithDecimal)
         End Get
     End Property
-    <CategoryAttribute("03 Flags"), Description(FIELDDESC_FLAGS_GENERAL)> ReadOnly Property FlagsFault() As String
+    <CategoryAttribute(PROPERTYGROUP_REGISTERS), Description(FIELDDESC_FLAGS_GENERAL)> ReadOnly Property FlagsFault() As String
         Get
             Return moduleStringBox.StringBoxBinaryByte(rh_flags_fault, moduleStringBox.enumStringBoxBinaryFormat.WithDecimal)
         End Get
     End Property
-    <CategoryAttribute("03 Flags"), Description(FIELDDESC_FLAGS_GENERAL)> ReadOnly Property FlagsOverrange() As String
+    <CategoryAttribute(PROPERTYGROUP_REGISTERS), Description(FIELDDESC_FLAGS_GENERAL)> ReadOnly Property FlagsOverrange() As String
         Get
             Return moduleStringBox.StringBoxBinaryByte(rh_flags_overrange, moduleStringBox.enumStringBoxBinaryFormat.WithDecimal)
         End Get
     End Property
-    <CategoryAttribute("03 Flags"), Description(FIELDDESC_FLAGS_GENERAL)> ReadOnly Property FlagsSound() As String
+    <CategoryAttribute(PROPERTYGROUP_REGISTERS), Description(FIELDDESC_FLAGS_GENERAL)> ReadOnly Property FlagsSound() As String
         Get
             Return moduleStringBox.StringBoxBinaryByte(rh_flags_sound, moduleStringBox.enumStringBoxBinaryFormat.WithDecimal)
         End Get
     End Property
-    <CategoryAttribute("03 Flags"), Description(FIELDDESC_FLAGS_GENERAL)> ReadOnly Property FlagsAlarm() As String
+    <CategoryAttribute(PROPERTYGROUP_REGISTERS), Description(FIELDDESC_FLAGS_GENERAL)> ReadOnly Property FlagsAlarm() As String
         Get
             Return moduleStringBox.StringBoxBinaryByte(rh_flags_alarm, moduleStringBox.enumStringBoxBinaryFormat.WithDecimal)
         End Get
@@ -302,17 +300,17 @@ Public Class classRadHoundStreamData
 
 #End Region
 #Region " GROSS COUNTS "
-    <CategoryAttribute("04 Gross Counts"), Description("new (gross)")> ReadOnly Property GrossNewValue() As String
+    <CategoryAttribute(PROPERTYGROUP_GROSS), Description("new (gross)")> ReadOnly Property GrossNewValue() As String
         Get
             Return rh_buffers(RINGBUFFER_GROSS).value_new & " " & rh_buffers(RINGBUFFER_GROSS).value_units.ToString
         End Get
     End Property
-    <CategoryAttribute("04 Gross Counts"), Description("mean (gross)")> ReadOnly Property GrossMeanValue() As String
+    <CategoryAttribute(PROPERTYGROUP_GROSS), Description("mean (gross)")> ReadOnly Property GrossMeanValue() As String
         Get
             Return rh_buffers(RINGBUFFER_GROSS).value_mean & " " & rh_buffers(RINGBUFFER_GROSS).value_units.ToString
         End Get
     End Property
-    <CategoryAttribute("04 Gross Counts"), Description("ringbuffer (gross)")> ReadOnly Property GrossRingBuffer() As String
+    <CategoryAttribute(PROPERTYGROUP_GROSS), Description("ringbuffer (gross)")> ReadOnly Property GrossRingBuffer() As String
         Get
             ' Shown as "n of max", for example "12 of 32".
             Return rh_buffers(RINGBUFFER_GROSS).ring_n & " of " & rh_buffers(RINGBUFFER_GROSS).ring_max
@@ -321,17 +319,17 @@ Public Class classRadHoundStreamData
 
 #End Region
 #Region " ALPHA COUNTS "
-    <CategoryAttribute("05 Alpha Counts"), Description("new (alpha)")> ReadOnly Property AlphaNewValue() As String
+    <CategoryAttribute(PROPERTYGROUP_ALPHA), Description("new (alpha)")> ReadOnly Property AlphaNewValue() As String
         Get
             Return rh_buffers(RINGBUFFER_ALPHA).value_new & " " & rh_buffers(RINGBUFFER_ALPHA).value_units.ToString
         End Get
     End Property
-    <CategoryAttribute("05 Alpha Counts"), Description("mean (alpha)")> ReadOnly Property AlphaMeanValue() As String
+    <CategoryAttribute(PROPERTYGROUP_ALPHA), Description("mean (alpha)")> ReadOnly Property AlphaMeanValue() As String
         Get
             Return rh_buffers(RINGBUFFER_ALPHA).value_mean & " " & rh_buffers(RINGBUFFER_ALPHA).value_units.ToString
         End Get
     End Property
-    <CategoryAttribute("05 Alpha Counts"), Description("Alpha RingBuffer")> ReadOnly Property AlphaRingBuffer() As String
+    <CategoryAttribute(PROPERTYGROUP_ALPHA), Description("Alpha RingBuffer")> ReadOnly Property AlphaRingBuffer() As String
         Get
             Return rh_buffers(RINGBUFFER_ALPHA).ring_n & " of " & rh_buffers(RINGBUFFER_ALPHA).ring_max
         End Get
@@ -339,17 +337,17 @@ Public Class classRadHoundStreamData
 
 #End Region
 #Region " WINDOW COUNTS "
-    <CategoryAttribute("06 Window Counts"), Description("new (window)")> ReadOnly Property WindowNewValue() As String
+    <CategoryAttribute(PROPERTYGROUP_WINDOW), Description("new (window)")> ReadOnly Property WindowNewValue() As String
         Get
             Return rh_buffers(RINGBUFFER_WINDOW).value_new & " " & rh_buffers(RINGBUFFER_WINDOW).value_units.ToString
         End Get
     End Property
-    <CategoryAttribute("06 Window Counts"), Description("mean (window)")> ReadOnly Property WindowMeanValue() As String
+    <CategoryAttribute(PROPERTYGROUP_WINDOW), Description("mean (window)")> ReadOnly Property WindowMeanValue() As String
         Get
             Return rh_buffers(RINGBUFFER_WINDOW).value_mean & " " & rh_buffers(RINGBUFFER_WINDOW).value_units.ToString
         End Get
     End Property
-    <CategoryAttribute("06 Window Counts"), Description("Window RingBuffer")> ReadOnly Property WindowRingBuffer() As String
+    <CategoryAttribute(PROPERTYGROUP_WINDOW), Description("Window RingBuffer")> ReadOnly Property WindowRingBuffer() As String
         Get
             Return rh_buffers(RINGBUFFER_WINDOW).ring_n & " of " & rh_buffers(RINGBUFFER_WINDOW).ring_max
         End Get
@@ -357,61 +355,61 @@ Public Class classRadHoundStreamData
 
 #End Region
 #Region " BATTERY "
-    <CategoryAttribute("07 Battery"), Description("new (battery)")> ReadOnly Property BatteryNewValue() As String
+    <CategoryAttribute(PROPERTYGROUP_BATTERY), Description("new (battery)")> ReadOnly Property BatteryNewValue() As String
         Get
             Return rh_buffers(RINGBUFFER_BAT).value_new & " " & rh_buffers(RINGBUFFER_BAT).value_units.ToString
         End Get
     End Property
-    <CategoryAttribute("07 Battery"), Description("mean (battery)")> ReadOnly Property BatteryMeanValue() As String
+    <CategoryAttribute(PROPERTYGROUP_BATTERY), Description("mean (battery)")> ReadOnly Property BatteryMeanValue() As String
         Get
             ' The mean is rounded to a whole number, so 3712.6 shows as "3713". New values use
             ' default formatting.
             Return rh_buffers(RINGBUFFER_BAT).value_mean.ToString("0") & " " & rh_buffers(RINGBUFFER_BAT).value_units.ToString
         End Get
     End Property
-    <CategoryAttribute("07 Battery"), Description("Battery RingBuffer")> ReadOnly Property BatteryRingBuffer() As String
+    <CategoryAttribute(PROPERTYGROUP_BATTERY), Description("Battery RingBuffer")> ReadOnly Property BatteryRingBuffer() As String
         Get
             Return rh_buffers(RINGBUFFER_BAT).ring_n & " of " & rh_buffers(RINGBUFFER_BAT).ring_max
         End Get
     End Property
-    <CategoryAttribute("07 Battery"), Description("BAT_Profile")> ReadOnly Property BatteryProfile() As enumRHBatteryProfile
+    <CategoryAttribute(PROPERTYGROUP_BATTERY), Description(FIELDDESC_BAT_PROFILE)> ReadOnly Property BatteryProfile() As enumRHBatteryProfile
         Get
             Return rh_bat_profile
         End Get
     End Property
 #End Region
 #Region " HIGH VOLTAGE "
-    <CategoryAttribute("08 High Voltage"), Description("new (HV)")> ReadOnly Property HVNewValue() As String
+    <CategoryAttribute(PROPERTYGROUP_HV), Description("new (HV)")> ReadOnly Property HVNewValue() As String
         Get
             Return rh_buffers(RINGBUFFER_HVT).value_new & " " & rh_buffers(RINGBUFFER_HVT).value_units.ToString
         End Get
     End Property
-    <CategoryAttribute("08 High Voltage"), Description("mean (HV)")> ReadOnly Property HVMeanValue() As String
+    <CategoryAttribute(PROPERTYGROUP_HV), Description("mean (HV)")> ReadOnly Property HVMeanValue() As String
         Get
             Return rh_buffers(RINGBUFFER_HVT).value_mean.ToString("0") & " " & rh_buffers(RINGBUFFER_HVT).value_units.ToString
         End Get
     End Property
-    <CategoryAttribute("08 High Voltage"), Description("HV RingBuffer")> ReadOnly Property HVRingBuffer() As String
+    <CategoryAttribute(PROPERTYGROUP_HV), Description("HV RingBuffer")> ReadOnly Property HVRingBuffer() As String
         Get
             Return rh_buffers(RINGBUFFER_HVT).ring_n & " of " & rh_buffers(RINGBUFFER_HVT).ring_max
         End Get
     End Property
-    <CategoryAttribute("08 High Voltage"), Description("HV_Limiter")> ReadOnly Property HVLimiter() As Integer
+    <CategoryAttribute(PROPERTYGROUP_HV), Description(FIELDDESC_HV_LIMITER)> ReadOnly Property HVLimiter() As Integer
         Get
             Return rh_hv_limiter
         End Get
     End Property
-    <CategoryAttribute("08 High Voltage"), Description("HV_Desired")> ReadOnly Property HVDesired() As Integer
+    <CategoryAttribute(PROPERTYGROUP_HV), Description(FIELDDESC_HV_DESIRED)> ReadOnly Property HVDesired() As Integer
         Get
             Return rh_hv_desired
         End Get
     End Property
-    <CategoryAttribute("08 High Voltage"), Description("HV_Expected")> ReadOnly Property HVExpected() As Integer
+    <CategoryAttribute(PROPERTYGROUP_HV), Description(FIELDDESC_HV_EXPECTED)> ReadOnly Property HVExpected() As Integer
         Get
             Return rh_hv_expected
         End Get
     End Property
-    <CategoryAttribute("08 High Voltage"), Description("HV_Tolerance")> ReadOnly Property HVTolerance() As Integer
+    <CategoryAttribute(PROPERTYGROUP_HV), Description(FIELDDESC_HV_TOLERANCE)> ReadOnly Property HVTolerance() As Integer
         Get
             Return rh_hv_tolerance
         End Get
@@ -642,11 +640,11 @@ Public Class classRadHoundStreamData
         field_descriptions(FIELDINDEX_FLAGS_OVERRANGE) = FIELDDESC_FLAGS_OVERRANGE
         field_descriptions(FIELDINDEX_FLAGS_SOUND) = FIELDDESC_FLAGS_SOUND
         field_descriptions(FIELDINDEX_FLAGS_ALARM) = FIELDDESC_FLAGS_ALARM
-        field_descriptions(FIELDINDEX_HVT_LIMITER) = FIELDNAME_HV_LIMITER
-        field_descriptions(FIELDINDEX_HVT_EXPECTED) = FIELDNAME_HV_EXPECTED
-        field_descriptions(FIELDINDEX_HVT_DESIRED) = FIELDNAME_HV_DESIRED
-        field_descriptions(FIELDINDEX_HVT_TOLERANCE) = FIELDNAME_HV_TOLERANCE
-        field_descriptions(FIELDINDEX_BAT_PROFILE) = FIELDNAME_BAT_PROFILE
+        field_descriptions(FIELDINDEX_HVT_LIMITER) = FIELDDESC_HV_LIMITER
+        field_descriptions(FIELDINDEX_HVT_EXPECTED) = FIELDDESC_HV_EXPECTED
+        field_descriptions(FIELDINDEX_HVT_DESIRED) = FIELDDESC_HV_DESIRED
+        field_descriptions(FIELDINDEX_HVT_TOLERANCE) = FIELDDESC_HV_TOLERANCE
+        field_descriptions(FIELDINDEX_BAT_PROFILE) = FIELDDESC_BAT_PROFILE
         field_descriptions(FIELDINDEX_GC_NEW) = "new (gross)"
         field_descriptions(FIELDINDEX_GC_MEAN) = "mean (gross)"
         field_descriptions(FIELDINDEX_GC_RINGN) = "buffer size (gross)"

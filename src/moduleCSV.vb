@@ -74,7 +74,7 @@ Module moduleCSV
                 Dim p As Int16
                 ' The header holds the quoted property names, for example "VerbalTag","UserName".
                 For p = 1 To userProperties.Count
-                    writer.Write(Chr(34) & userProperties(p - 1).Name & Chr(34))
+                    writer.Write(ControlChars.Quote & userProperties(p - 1).Name & ControlChars.Quote)
                     If p <> userProperties.Count Then writer.Write(",")
                 Next
                 writer.Write(vbCrLf)
@@ -85,8 +85,8 @@ Module moduleCSV
                         ' Commas become spaces, so "Smith, J" is saved as "Smith  J", and a quote is
                         ' doubled, as the reader expects inside quotes. A value of Nothing is written
                         ' as "".
-                        f = Convert.ToString(dbitem.GetType().GetProperty(userProperties(p - 1).Name).GetValue(dbitem, Nothing)).Replace(",", " ").Replace(Chr(34), Chr(34) & Chr(34))
-                        writer.Write(Chr(34) & f & Chr(34))
+                        f = Convert.ToString(dbitem.GetType().GetProperty(userProperties(p - 1).Name).GetValue(dbitem, Nothing)).Replace(",", " ").Replace(ControlChars.Quote, ControlChars.Quote & ControlChars.Quote)
+                        writer.Write(ControlChars.Quote & f & ControlChars.Quote)
                         If p <> userProperties.Count Then writer.Write(",")
                     Next
                     writer.Write(vbCrLf)
