@@ -200,7 +200,7 @@ Public Class classCommandDefinition
 
     End Function
 
-    Public Function strTryGrabBitOfResponse(ByVal start As Integer, ByVal len As integer) As String
+    Public Function strTryGrabBitOfResponse(ByVal start As Integer, ByVal len As Integer) As String
 
         Dim s As String = ""
         Dim ndx As Integer

@@ -48,12 +48,6 @@ Public Class FormClassOptions
             rbUseBackground.Checked = True
         End If
 
-        If My.Settings.FindComPort Then
-            rbComPortAuto.Checked = True
-        Else
-            rbComPortManual.Checked = True
-        End If
-
         ' Set background options
         If My.Settings.UseRollingBackground Then
             ' Both background panels start disabled. Checking a radio here runs the handler that

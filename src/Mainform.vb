@@ -335,7 +335,7 @@ Public Class Mainform
                 HighAlarmPPE = HighAlarm
                 lblResultSequence.Text = "Personal protection Equipment"
             Case eCountSession.LeftHand
-                MaxCountLH = Countslist.Max
+                MaxCountLH = maxCount
                 HighAlarmLH = HighAlarm
                 lblResultSequence.Text = "Left Hand"
             Case eCountSession.RightHand
