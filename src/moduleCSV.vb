@@ -69,8 +69,7 @@ Module moduleCSV
             Using writer As StreamWriter = New StreamWriter(csvNameWithExt)
 
                 'header
-                Dim templateUser As New UsersModule.User
-                Dim userProperties As PropertyInfo() = templateUser.GetType().GetProperties()
+                Dim userProperties As PropertyInfo() = GetType(UsersModule.User).GetProperties()
                 Dim p As Int16
                 ' The header holds the quoted property names, for example "VerbalTag","UserName".
                 For p = 1 To userProperties.Count
